@@ -9,7 +9,9 @@ Module SetItUp
     Public lngTickStore As Long
     Public DelayMS As Integer
 
-    Private Declare Function GetTickCount Lib "kernel32" () As Long
+    Private Function GetTickCount() As Long
+        Return Environment.TickCount
+    End Function
 
     'sets up the information on the cards
     Public Sub EstCardInformation()

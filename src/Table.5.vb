@@ -104,7 +104,7 @@ Partial Public Class Table
             Next
         End If
 
-        ' Labels exist only for NHand and SHand. Any other Who value still has its cards moved by
+        ' Labels exist only for NHand and Phand. Any other Who value still has its cards moved by
         ' the MeldedS branch, but no label changes.
         Select Case Who
             Case SetItUp.WH.NHand
@@ -322,7 +322,7 @@ Partial Public Class Table
                             LBlBlackThreesN.Text = "Cards:- " & SetItUp.Melds(TheValue).TotMelded(Who)
                     End Select
                 End If
-            Case SetItUp.WH.SHand
+            Case SetItUp.WH.Phand
                 ' The lower side follows the same rules as the upper side: rank 2 is skipped and
                 ' threes show only a count.
                 If Not (TheValue = 2) Then

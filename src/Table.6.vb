@@ -524,6 +524,8 @@ Partial Public Class Table
         Else
             PlayUh()
             PauseIt()
+            My.Settings.GamesWonN += 1
+            My.Settings.Save()
             If MessageBox.Show(My.Settings.Sname & " Unfortunately you lost " & _
             "the game. See Score Board for details. Do you wish to play " & _
             "another game?", "Yes/No question", MessageBoxButtons.YesNo, _

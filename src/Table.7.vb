@@ -78,6 +78,8 @@ Partial Public Class Table
         '  Points of this hand
         PtsG(0) = BnsScore(0) + OutFirstBns(0) + HandScore(0) - PtsHand(0)
         PtsG(1) = BnsScore(1) + OutFirstBns(1) + HandScore(1) - PtsHand(1)
+        LBlHandTotalP.Text = CStr(PtsG(0))
+        LblHandTotalN.Text = CStr(PtsG(1))
 
         LblGamePointsP.Text = CStr(My.Settings.TotalScoreS)
         LblGamePointsN.Text = CStr(My.Settings.TotalScoreN)
