@@ -28,6 +28,7 @@ Module Drive
 
     ''' <summary>Starts the table as the program does, after a settings reset.</summary>
     Function Open() As Table
+        Dim Loaded = Settings.Speed ' Mono's Reset leaves saved values alone until one is read
         Settings.Reset()
         Settings.Speed = 1
         Replies.Clear() : Seen.Clear() : Steps.Clear()
