@@ -262,7 +262,7 @@ Partial Public Class Table
     ''' </summary>
     Private Sub SpecialOfferToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SpecialOfferToolStripMenuItem.Click
         'Takes us to buy the game
-        'Through xdg-open: Mono's shell execute of an address finds no way to open it.
+        'Named xdg-open: Mono's shell execute of an address finds xdg-open but never runs it.
         System.Diagnostics.Process.Start("xdg-open", "https://www.regnow.com/checkout/cart/new/PRODUCT_ID")
     End Sub
 
