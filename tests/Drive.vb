@@ -159,3 +159,13 @@ Module Drive
         Return Field(t, Name)
     End Function
 End Module
+
+''' <summary>Each test opens its own table and closes it after.</summary>
+Public MustInherit Class TableTest
+    Implements IDisposable
+    Protected ReadOnly T As Table = Open()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Close(T)
+    End Sub
+End Class

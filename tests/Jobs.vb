@@ -1,11 +1,6 @@
 ''' <summary>One test a job (J1 to J18 of the plan), through the table as the program runs it.</summary>
 Public Class Jobs
-    Implements IDisposable
-    Private ReadOnly T As Table = Open()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Close(T)
-    End Sub
+    Inherits TableTest
 
     <Fact>
     Sub J01_StartShowsTheNoticeThenLaysTheDeckFaceDown()

@@ -1,11 +1,6 @@
 ''' <summary>The rules the jobs rest on, each family of cases in one test.</summary>
 Public Class Rules
-    Implements IDisposable
-    Private ReadOnly T As Table = Open()
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Close(T)
-    End Sub
+    Inherits TableTest
 
     <Fact>
     Sub MinimumMeldRisesWithTheSidesTotal()
