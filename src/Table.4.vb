@@ -239,15 +239,15 @@ Partial Public Class Table
                 CardCount(Cds(J).Rnk) += 1
             End If
         Next
-        ' Three or more twos count 20 points each. They are skipped if they are the whole hand,
-        ' there is no canasta yet, and they would bring the twos meld to exactly seven.
-        If CardCount(Ranks.Two) >= 3 Then
-            If NCH(Who) = CardCount(Ranks.Two) And
+        ' Three or more aces count 20 points each. They are skipped if they are the whole hand,
+        ' there is no canasta yet, and they would bring the aces meld to exactly seven.
+        If CardCount(Ranks.Ace) >= 3 Then
+            If NCH(Who) = CardCount(Ranks.Ace) And
                 HasCanasta(Who) = False And
-                CardCount(Ranks.Two) + Melds(Ranks.Two).TotMelded(Who) = 7 Then
+                CardCount(Ranks.Ace) + Melds(Ranks.Ace).TotMelded(Who) = 7 Then
                 PossibleMeldCard(1) = False
             Else
-                PossiblePoints(Who) += CardCount(Ranks.Two) * 20
+                PossiblePoints(Who) += CardCount(Ranks.Ace) * 20
                 PossibleMeldCard(1) = True
             End If
         End If
@@ -280,12 +280,12 @@ Partial Public Class Table
             End If
         Next
 
-        ' A single card may go onto a meld already made, unless it is the last card in hand, there
-        ' is no canasta yet, and it would make that meld exactly seven.
-        If CardCount(Ranks.Two) >= 1 And Melds(Ranks.Two).MeldsMade(Who) Then
+        ' A single ace, or below a four to king, may go onto a meld already made, unless it is
+        ' the last card in hand, there is no canasta yet, and it would make that meld exactly seven.
+        If CardCount(Ranks.Ace) >= 1 And Melds(Ranks.Ace).MeldsMade(Who) Then
             If NCH(Who) = 1 And
                 HasCanasta(Who) = False And
-                CardCount(Ranks.Two) + Melds(Ranks.Two).TotMelded(Who) = 7 Then
+                CardCount(Ranks.Ace) + Melds(Ranks.Ace).TotMelded(Who) = 7 Then
                 PossibleMeldCard(1) = False
             Else
                 PossibleMeldCard(1) = True

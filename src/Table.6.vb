@@ -482,9 +482,9 @@ Partial Public Class Table
                         MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
                 End If
             End If
-        Loop While Not (My.Settings.TotalScoreN >= My.Settings.TargetScore Or _
-        (My.Settings.TotalScoreS >= My.Settings.TargetScore And Not _
-        My.Settings.TotalScoreN = My.Settings.TotalScoreS))
+        Loop While Not ((My.Settings.TotalScoreN > My.Settings.TargetScore Or _
+        My.Settings.TotalScoreS > My.Settings.TargetScore) And Not _
+        My.Settings.TotalScoreN = My.Settings.TotalScoreS)
         My.Settings.GameStarted = False
         HandOver = True
         BtnSave.Visible = False

@@ -15,21 +15,21 @@ Partial Public Class Table
                 If SetItUp.Cds(n).Pos = SetItUp.WH.MeldedS Then
                     SetItUp.Cds(n).Pos = SetItUp.WH.Phand
                     ' Decrement before testing for zero, so the last card out clears MeldsMade and
-                    ' refreshes that rank's label.
-                    SetItUp.Melds(SetItUp.Cds(n).Rnk).TotMelded(0) -= 1
-                    If SetItUp.Melds(SetItUp.Cds(n).Rnk).TotMelded(0) = 0 Then
-                        SetItUp.Melds(SetItUp.Cds(n).Rnk).MeldsMade(0) = False
-                        ChangeTxtLbl(SetItUp.Cds(n).Rnk)
+                    ' refreshes that meld's label.
+                    SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).TotMelded(0) -= 1
+                    If SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).TotMelded(0) = 0 Then
+                        SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).MeldsMade(0) = False
+                        ChangeTxtLbl(SetItUp.Cds(n).WhichMeld(0))
                     End If
                     GetBonusScores(SetItUp.WH.Phand)
-                    SortaMeld(SetItUp.Cds(n).Rnk, SetItUp.WH.Phand)
+                    SortaMeld(SetItUp.Cds(n).WhichMeld(0), SetItUp.WH.Phand)
                     SortP()
                     ' Card indices 1 to 12 count as wild, so they also lower WildMelded; MixedMeld
                     ' clears when it reaches zero.
                     If n >= 1 And n <= 12 Then
-                        SetItUp.Melds(SetItUp.Cds(n).Rnk).WildMelded(0) -= 1
-                        If SetItUp.Melds(SetItUp.Cds(n).Rnk).WildMelded(0) = 0 Then
-                            SetItUp.Melds(SetItUp.Cds(n).Rnk).MixedMeld(0) = False
+                        SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).WildMelded(0) -= 1
+                        If SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).WildMelded(0) = 0 Then
+                            SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).MixedMeld(0) = False
                         End If
                     End If
                     TSNMinMeld.Text = "Min Meld P " & CStr(MinMeld(0))
@@ -42,32 +42,32 @@ Partial Public Class Table
             End If
         Next
 
-        ' Once the minimum is met, only ranks with fewer than three melded cards come back.
-        ' Because the test runs before the decrement, a rank with 2 drops to 1, then 0, and both
+        ' Once the minimum is met, only melds with fewer than three melded cards come back.
+        ' Because the test runs before the decrement, a meld with 2 drops to 1, then 0, and both
         ' cards return.
         For n As Integer = 1 To 108
             If MinMeldMet(0) = True Then
                 If SetItUp.Cds(n).Pos = SetItUp.WH.MeldedS Then
-                    If SetItUp.Melds(SetItUp.Cds(n).Rnk).TotMelded(0) < 3 Then
-                        SetItUp.Melds(SetItUp.Cds(n).Rnk).TotMelded(0) -= 1
+                    If SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).TotMelded(0) < 3 Then
+                        SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).TotMelded(0) -= 1
                         SetItUp.Cds(n).Pos = SetItUp.WH.Phand
-                        If SetItUp.Melds(SetItUp.Cds(n).Rnk).TotMelded(0) = 0 Then
-                            SetItUp.Melds(SetItUp.Cds(n).Rnk).MeldsMade(0) = False
-                            ChangeTxtLbl(SetItUp.Cds(n).Rnk)
+                        If SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).TotMelded(0) = 0 Then
+                            SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).MeldsMade(0) = False
+                            ChangeTxtLbl(SetItUp.Cds(n).WhichMeld(0))
                         End If
                         GetBonusScores(SetItUp.WH.Phand)
-                        SortaMeld(SetItUp.Cds(n).Rnk, SetItUp.WH.Phand)
+                        SortaMeld(SetItUp.Cds(n).WhichMeld(0), SetItUp.WH.Phand)
                         SortP()
                         If n = 1 Or n = 2 Or n = 3 Or n = 4 Then
-                            SetItUp.Melds(SetItUp.Cds(n).Rnk).WildMelded(0) -= 1
-                            If SetItUp.Melds(SetItUp.Cds(n).Rnk).WildMelded(0) = 0 Then
-                                SetItUp.Melds(SetItUp.Cds(n).Rnk).MixedMeld(0) = False
+                            SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).WildMelded(0) -= 1
+                            If SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).WildMelded(0) = 0 Then
+                                SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).MixedMeld(0) = False
                             End If
                         End If
                         If n = 5 Or n = 6 Or n = 7 Or n = 8 Or n = 9 Or n = 10 Or n = 11 Or n = 12 Then
-                            SetItUp.Melds(SetItUp.Cds(n).Rnk).WildMelded(0) -= 1
-                            If SetItUp.Melds(SetItUp.Cds(n).Rnk).WildMelded(0) = 0 Then
-                                SetItUp.Melds(SetItUp.Cds(n).Rnk).MixedMeld(0) = False
+                            SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).WildMelded(0) -= 1
+                            If SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).WildMelded(0) = 0 Then
+                                SetItUp.Melds(SetItUp.Cds(n).WhichMeld(0)).MixedMeld(0) = False
                             End If
                         End If
                         SortP()

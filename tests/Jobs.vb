@@ -104,15 +104,20 @@ Public Class Jobs
         PlayGame(T, "NewGameToolStripMenuItem_Click")
     End Sub
 
+    ''' <summary>Empties the player's hand and ends the turn, so the hand ends.</summary>
+    Private Shared Sub GoOut(x As Table)
+        For Each c In Enumerable.Range(1, 108).Where(Function(i) Cds(i).Pos = WH.Phand)
+            Cds(c).Pos = WH.Deck
+        Next
+        Run(x, "SortP")
+        SetField(x, "Pturn", False)
+    End Sub
+
     <Theory, InlineData(True), InlineData(False)>
     Sub J09_HandEndsWithResultsThenTheGame(Won As Boolean)
         [When](AddressOf PlayersTurn, Sub(x)
                                            If Won Then Settings.TotalScoreS = 6000 Else Settings.TotalScoreN = 6000
-                                           For Each c In Enumerable.Range(1, 108).Where(Function(i) Cds(i).Pos = WH.Phand)
-                                               Cds(c).Pos = WH.Deck
-                                           Next
-                                           Run(x, "SortP")
-                                           SetField(x, "Pturn", False)
+                                           GoOut(x)
                                        End Sub)
         [When](Function(x) x.Results.Visible, Sub(x)
                                                   Assert.Equal("100", x.LblOutFirstP.Text)
@@ -125,6 +130,21 @@ Public Class Jobs
                                            Assert.StartsWith("Yes/No question", Seen.Last())
                                            Assert.Equal({If(Won, 1, 0), If(Won, 0, 1)}, {Settings.GamesWonS, Settings.GamesWonN})
                                            Assert.Equal(0, Settings.TotalScoreS)
+                                       End Sub)
+        PlayGame(T, "NewGameToolStripMenuItem_Click")
+    End Sub
+
+    <Fact>
+    Sub J09_EqualTotalsOverTheTargetPlayAnotherHand()
+        [When](AddressOf PlayersTurn, AddressOf GoOut)
+        [When](Function(x) x.Results.Visible, Sub(x)
+                                                  Settings.TotalScoreS = 6000 : Settings.TotalScoreN = 6000
+                                                  Replies.Enqueue("OK") : Replies.Enqueue("Yes") ' Yes: a game ended by mistake plays again, not End
+                                                  ClickOn(x, "BtmNew_Click")
+                                              End Sub)
+        [When](AddressOf PlayersTurn, Sub(x)
+                                           Assert.StartsWith("Game Drawn - another round", Seen.Last())
+                                           Assert.Equal({0, 0, 6000}, {Settings.GamesWonS, Settings.GamesWonN, Settings.TotalScoreS})
                                        End Sub)
         PlayGame(T, "NewGameToolStripMenuItem_Click")
     End Sub

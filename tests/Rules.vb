@@ -124,6 +124,26 @@ Public Class Rules
     End Sub
 
     <Fact>
+    Sub TakeBackFindsTheMeldAWildSitsIn()
+        DealDrawn(T, {89, 90, 91, 1, 5, 17, 18, 19})
+        ClickCard(T, 89, 90, 91, 1)
+        ClickOn(T, "LblKingsS_Click")
+        ClickCard(T, 5)
+        ClickOn(T, "LblKingsS_Click")
+        ClickCard(T, 17)
+        ClickOn(T, "BtnTakeBack_Click")
+        Assert.Equal({5, 2, 0}, {Melds(13).TotMelded(0), Melds(13).WildMelded(0), Melds(4).TotMelded(0)})
+        Assert.Equal({WH.MeldedS, WH.MeldedS, WH.Phand}, {Cds(1).Pos, Cds(5).Pos, Cds(17).Pos})
+        Settings.TotalScoreS = 1500
+        DealDrawn(T, {41, 42, 43, 1, 17})
+        ClickCard(T, 41, 42, 43, 1)
+        ClickOn(T, "LblSevensS_Click")
+        ClickOn(T, "BtnTakeBack_Click")
+        Assert.Equal({0, 0}, {Melds(7).TotMelded(0), Melds(7).WildMelded(0)})
+        Assert.Equal(5, CardsIn(WH.Phand))
+    End Sub
+
+    <Fact>
     Sub DiscardRefusals()
         Settings.TotalScoreS = 100
         DealDrawn(T, {89, 90, 91, 17})
@@ -152,6 +172,16 @@ Public Class Rules
         Run(T, "DiscardWhatCard")
         Assert.Equal(41, Field(T, "UpCard"))
         Assert.Equal(WH.Discard, Cds(41).Pos)
+    End Sub
+
+    <Fact>
+    Sub NorthMeldsAcesOnlyWithThreeAces()
+        Deal(T, {18}, {5, 6, 7, 97, 98, 25, 41, 57})
+        Run(T, "WhatCanBeMeldedBot")
+        Assert.Equal(0, Melds(1).TotMelded(1))
+        Deal(T, {18}, {97, 98, 99, 89, 90, 91, 25, 41, 57})
+        Run(T, "WhatCanBeMeldedBot")
+        Assert.Equal({3, 3}, {Melds(1).TotMelded(1), Melds(13).TotMelded(1)})
     End Sub
 
     <Fact>
