@@ -182,6 +182,7 @@ Partial Public Class Table
         ' the form's full width, and every row gets the same blend.
         Dim lgBrush As LinearGradientBrush = New LinearGradientBrush(New Point(0, 25), New Point(Me.Width, 25), Color.SaddleBrown, Color.Bisque)
         g.FillRectangle(lgBrush, Me.ClientRectangle)
+        lgBrush.Dispose()
 
     End Sub
     'This Subroutine is the only one used now to
@@ -270,9 +271,10 @@ Partial Public Class Table
         Dim Prompt As String
         Prompt = "Please enter your name "
         Dim UserName As String
-        ' InputBox returns an empty string when Cancel is pressed, and that empty string is saved
-        ' as the name.
+        ' InputBox returns an empty string when Cancel is pressed, and the name then stays as it
+        ' was.
         UserName = InputBox(Prompt)
+        If UserName = "" Then Exit Sub
         My.Settings.Sname = UserName
         ' Saving makes the new name persist to later runs, not just this session.
         My.Settings.Save()

@@ -27,6 +27,7 @@ Partial Public Class Table
 
         'display input box
         Dim myValue = InputBox(Msg, title, defaultValue)
+        If myValue = "" Then Exit Sub
         My.Settings.NName = myValue
         My.Settings.Save()
         TSNNameN.Text = My.Settings.NName
@@ -251,9 +252,9 @@ Partial Public Class Table
         ' the stock holds at least one card.
         While Found = False
             Randomize()
-            ' Assigning the Single to an Integer rounds it, so TheCard runs from 0 to 108; for
-            ' example 0.996 times 108 is 107.57, which is stored as 108.
-            Dim TheCard As Integer = Rnd() * 108
+            ' Int truncates before the offset, so TheCard runs from 1 to 108, each as likely; for
+            ' example 0.996 times 108 is 107.57, which gives card 108.
+            Dim TheCard As Integer = Int(Rnd() * 108) + 1
             If Cds(TheCard).Pos = WH.Deck Then
                 Found = True
                 Temp = TheCard

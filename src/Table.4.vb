@@ -256,7 +256,7 @@ Partial Public Class Table
         ' three kings add 30.
         For j As Integer = 4 To 7
             If CardCount(j) >= 3 Then
-                If NCH(Who) = CardCount(Ranks.Two) And
+                If NCH(Who) = CardCount(j) And
                     HasCanasta(Who) = False And
                     CardCount(j) + Melds(j).TotMelded(Who) = 7 Then
                     PossibleMeldCard(j) = False
@@ -269,7 +269,7 @@ Partial Public Class Table
 
         For j As Integer = 8 To 13
             If CardCount(j) >= 3 Then
-                If NCH(Who) = CardCount(Ranks.Two) And
+                If NCH(Who) = CardCount(j) And
                     HasCanasta(Who) = False And
                     CardCount(j) + Melds(j).TotMelded(Who) = 7 Then
                     PossibleMeldCard(j) = False

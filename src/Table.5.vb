@@ -87,8 +87,8 @@ Partial Public Class Table
                 End If
             Next
 
-            ' Non-wild cards on this side step only 1 px, so a meld's stack is half as tall as on
-            ' the other side. The fifth card lands at 220 + 4 = 224.
+            ' Non-wild cards on this side step 2 px, as on the other side. The fifth card lands at
+            ' 220 + 4 * 2 = 228.
             For Crd As Integer = 1 To 108
                 If SetItUp.Cds(Crd).Pos = SetItUp.WH.MeldedN Then
                     If SetItUp.Cds(Crd).WhichMeld(Who) = TheValue Then
@@ -96,7 +96,7 @@ Partial Public Class Table
                             SetItUp.PxCds(Crd).Left = iMeldLeft(TheValue)
                             SetItUp.PxCds(Crd).Top = TopS
                             SetItUp.PxCds(Crd).BringToFront()
-                            TopS += 1
+                            TopS += 2
                             SetItUp.PauseIt()
                         End If
                     End If

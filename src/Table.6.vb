@@ -231,7 +231,7 @@ Partial Public Class Table
         If NCH(1) = 1 Then Exit Sub
 
         RepeatMeld = 0
-        If CardCount(Ranks.Joker) > 0 Or CardCount(Ranks.Two) > 0 _
+        If (CardCount(Ranks.Joker) > 0 Or CardCount(Ranks.Two) > 0) _
          And HasCanasta(1) And NCH(1) <= 3 Then
             ' U runs over the rank values 1 to 13.
             For U = 1 To 13

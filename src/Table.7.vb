@@ -110,11 +110,11 @@ Partial Public Class Table
         ' The game ends only when a total is strictly greater than TargetScore. Reaching it
         ' exactly does not end the game. Save is hidden once the game is over.
         If My.Settings.TotalScoreN > My.Settings.TargetScore Or My.Settings.TotalScoreS > My.Settings.TargetScore Then
-            LblInfoScores.Text = "Game is over - click 'Carry On' button'"
+            LblInfoScores.Text &= vbCrLf & "Game is over - click 'Carry On' button'"
             BtnSave.Visible = False
         Else
             BtnSave.Text = "Exit and Save"
-            LblInfoScores.Text = "Game not over - click 'Carry On' button or 'Éxit Game'"
+            LblInfoScores.Text &= vbCrLf & "Game not over - click 'Carry On' button or 'Éxit Game'"
         End If
         ' Restores the normal animation delay, which MakeDiscard raises while a card is moving.
         DelayMS = My.Settings.Speed
@@ -309,7 +309,7 @@ Partial Public Class Table
         ActionLblClicked(1)
     End Sub
 
-    Private Sub LblAcesS_Click(sender As Object, e As EventArgs) Handles LblAcesN.Click
+    Private Sub LblAcesS_Click(sender As Object, e As EventArgs)
         If CanJMeld(1) = False Then
             SortP()
             Exit Sub

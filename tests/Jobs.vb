@@ -41,6 +41,8 @@ Public Class Jobs
                                            Assert.True(x.BtnDiscard.Visible AndAlso x.BtnTakeBack.Visible)
                                        End Sub)
         PlayGame(T, "NewGameToolStripMenuItem_Click")
+        Deal(T, {}, Enumerable.Range(1, 106).ToArray()) ' the stock holds 107 and 108: each comes as often
+        Assert.InRange(Enumerable.Range(1, 3000).Count(Function(i) Run(T, "GetSingleCard") = 108), 1200, 1800)
     End Sub
 
     <Fact>

@@ -96,7 +96,7 @@ Public Class Rules
         Settings.Reload()
         Assert.Equal({1670, -25}, {Settings.TotalScoreS, Settings.TotalScoreN})
         Assert.True(T.BtnSave.Visible)
-        Assert.StartsWith("Game not over", T.LblInfoScores.Text)
+        Assert.StartsWith("Well done, you won this hand.See scores above." & vbCrLf & "Game not over", T.LblInfoScores.Text)
     End Sub
 
     <Fact>
