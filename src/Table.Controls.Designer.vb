@@ -12,7 +12,7 @@ Partial Class Table
     Friend WithEvents ChangeYourNameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ChangeNorthNameToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents StatisticsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents VjewWinnersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ViewWinnersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DeleteStatisticsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ChangeTargetScoreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SpecialOfferToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -19,7 +19,7 @@ Partial Class Table
         Me.ChangeYourNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ChangeNorthNameToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.VjewWinnersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ViewWinnersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DeleteStatisticsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ChangeTargetScoreToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ChangeTo1000ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -79,7 +79,7 @@ Partial Class Table
         Me.Results = New System.Windows.Forms.GroupBox()
         Me.LblInfoScores = New System.Windows.Forms.Label()
         Me.BtnMoveIt = New System.Windows.Forms.Button()
-        Me.BtmNew = New System.Windows.Forms.Button()
+        Me.BtnNew = New System.Windows.Forms.Button()
         Me.BtnSave = New System.Windows.Forms.Button()
         Me.LblGamePointsN = New System.Windows.Forms.Label()
         Me.LblGamePointsP = New System.Windows.Forms.Label()
@@ -172,14 +172,14 @@ Partial Class Table
         '
         'StatisticsToolStripMenuItem
         '
-        Me.StatisticsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.VjewWinnersToolStripMenuItem, Me.DeleteStatisticsToolStripMenuItem})
+        Me.StatisticsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ViewWinnersToolStripMenuItem, Me.DeleteStatisticsToolStripMenuItem})
         Me.StatisticsToolStripMenuItem.Name = "StatisticsToolStripMenuItem"
         resources.ApplyResources(Me.StatisticsToolStripMenuItem, "StatisticsToolStripMenuItem")
         '
-        'VjewWinnersToolStripMenuItem
+        'ViewWinnersToolStripMenuItem
         '
-        Me.VjewWinnersToolStripMenuItem.Name = "VjewWinnersToolStripMenuItem"
-        resources.ApplyResources(Me.VjewWinnersToolStripMenuItem, "VjewWinnersToolStripMenuItem")
+        Me.ViewWinnersToolStripMenuItem.Name = "ViewWinnersToolStripMenuItem"
+        resources.ApplyResources(Me.ViewWinnersToolStripMenuItem, "ViewWinnersToolStripMenuItem")
         '
         'DeleteStatisticsToolStripMenuItem
         '
@@ -614,7 +614,7 @@ Partial Class Table
         Me.Results.BackColor = System.Drawing.Color.Black
         Me.Results.Controls.Add(Me.LblInfoScores)
         Me.Results.Controls.Add(Me.BtnMoveIt)
-        Me.Results.Controls.Add(Me.BtmNew)
+        Me.Results.Controls.Add(Me.BtnNew)
         Me.Results.Controls.Add(Me.BtnSave)
         Me.Results.Controls.Add(Me.LblGamePointsN)
         Me.Results.Controls.Add(Me.LblGamePointsP)
@@ -659,14 +659,14 @@ Partial Class Table
         Me.BtnMoveIt.Name = "BtnMoveIt"
         Me.BtnMoveIt.UseVisualStyleBackColor = True
         '
-        'BtmNew
+        'BtnNew
         '
-        Me.BtmNew.BackColor = System.Drawing.Color.Cyan
-        Me.BtmNew.Cursor = System.Windows.Forms.Cursors.Hand
-        resources.ApplyResources(Me.BtmNew, "BtmNew")
-        Me.BtmNew.ForeColor = System.Drawing.Color.Black
-        Me.BtmNew.Name = "BtmNew"
-        Me.BtmNew.UseVisualStyleBackColor = False
+        Me.BtnNew.BackColor = System.Drawing.Color.Cyan
+        Me.BtnNew.Cursor = System.Windows.Forms.Cursors.Hand
+        resources.ApplyResources(Me.BtnNew, "BtnNew")
+        Me.BtnNew.ForeColor = System.Drawing.Color.Black
+        Me.BtnNew.Name = "BtnNew"
+        Me.BtnNew.UseVisualStyleBackColor = False
         '
         'BtnSave
         '

@@ -24,19 +24,19 @@ Partial Public Class Table
         End Select
 
 
-        ' F becomes true if the player has any meld of a natural rank. Wild cards and threes are
-        ' skipped, so they never count as the first meld.
-        Dim F As Boolean = False
+        ' HasMelded becomes true if the player has any meld of a natural rank. Wild cards and threes
+        ' are skipped, so they never count as the first meld.
+        Dim HasMelded As Boolean = False
         For J As Integer = 1 To 108      '   Have they made at least one meld
             If Cds(J).Rnk = Ranks.Joker Then Continue For
             If Cds(J).Rnk = Ranks.Two Then Continue For
             If Cds(J).Rnk = Ranks.BlackThree Then Continue For
             If Cds(J).Rnk = Ranks.RedThree Then Continue For
-            If Melds(Cds(J).Rnk).MeldsMade(Who) Then F = True
+            If Melds(Cds(J).Rnk).MeldsMade(Who) Then HasMelded = True
         Next
         ' Red threes score 100 each once the player has melded and minus 100 each before that. For
         ' example, two red threes with no meld give -200.
-        If F = False Then
+        If HasMelded = False Then
             BnsRed3(Who) = -100 * NumRed3(Who)
             PrintRed3Bonus(Who)
         Else
@@ -45,13 +45,13 @@ Partial Public Class Table
         End If
         ' All four red threes replace the per-card value: 800 with a meld, -800 without. This
         ' overrides the 400 or -400 set above.
-        If F Then
+        If HasMelded Then
             If NumRed3(Who) = 4 Then
                 BnsRed3(Who) = 800
                 PrintRed3Bonus(Who)
             End If
         End If
-        If F = False Then
+        If HasMelded = False Then
             If NumRed3(Who) = 4 Then
                 BnsRed3(Who) = -800
                 PrintRed3Bonus(Who)

@@ -13,10 +13,10 @@ Partial Public Class Table
         ' skipped.
         If HandOver Then Exit Sub
 
-        ' These are the starting Y positions of the four stacks. Top (389) and LeftW (383) belong
-        ' to the lower side, and TopS (220) and LeftWs (211) to the upper side. Each stack then
-        ' grows downward as cards are added.
-        Dim Top As Integer = 389, TopS As Integer = 220, LeftW As Integer = 383, LeftWs As Integer = 211
+        ' These are the starting Y positions of the four stacks. NaturalTopS (389) and WildTopS
+        ' (383) belong to the lower side, and NaturalTopN (220) and WildTopN (211) to the upper
+        ' side. Each stack then grows downward as cards are added.
+        Dim NaturalTopS As Integer = 389, NaturalTopN As Integer = 220, WildTopS As Integer = 383, WildTopN As Integer = 211
         ' These are the X position of each rank's column, set on every call so the table never
         ' depends on earlier state. The columns are roughly 57 px apart, from 4s at 59 through
         ' kings at 573, with aces (1) and threes (3) placed after the kings. Index 2 is not set
@@ -40,9 +40,9 @@ Partial Public Class Table
                         ' Crd never drops below 1 in this loop, so in practice this test keeps
                         ' only Crd up to 12.
                         If Not (Crd < 1 Or Crd > 12) Then
-                            SetItUp.PxCds(Crd).Top = LeftW
+                            SetItUp.PxCds(Crd).Top = WildTopS
                             SetItUp.PxCds(Crd).Left = iMeldLeft(TheValue)
-                            LeftW += 2
+                            WildTopS += 2
                         End If
                     End If
                 End If
@@ -51,7 +51,7 @@ Partial Public Class Table
             ' This second pass stacks every non-wild card of the meld, so twos and jokers are not
             ' moved here. It runs after the first pass, so BringToFront leaves these cards drawn
             ' above the ones placed earlier. A card with index 1 to 12 that is not wild is moved
-            ' again by this pass and ends up at the Top position.
+            ' again by this pass and ends up at the NaturalTopS position.
             For Crd As Integer = 1 To 108
                 If SetItUp.Cds(Crd).Pos = SetItUp.WH.MeldedS Then
                     If SetItUp.Cds(Crd).WhichMeld(Who) = TheValue Then
@@ -59,11 +59,11 @@ Partial Public Class Table
                             SetItUp.PxCds(Crd).Left = iMeldLeft(TheValue)
                             ' Each card goes 2 px below the previous one. The fifth non-wild card
                             ' of the meld lands at 389 + 4 * 2 = 397.
-                            SetItUp.PxCds(Crd).Top = Top
+                            SetItUp.PxCds(Crd).Top = NaturalTopS
                             ' Later cards are brought over earlier ones, so the last card laid is
                             ' the one fully visible at the bottom of the stack.
                             SetItUp.PxCds(Crd).BringToFront()
-                            Top += 2
+                            NaturalTopS += 2
                             SetItUp.PauseIt()
                         End If
                     End If
@@ -79,9 +79,9 @@ Partial Public Class Table
                 If SetItUp.Cds(Crd).Pos = SetItUp.WH.MeldedN Then
                     If SetItUp.Cds(Crd).WhichMeld(Who) = TheValue Then
                         If Not (Crd < 1 Or Crd > 12) Then
-                            SetItUp.PxCds(Crd).Top = LeftWs
+                            SetItUp.PxCds(Crd).Top = WildTopN
                             SetItUp.PxCds(Crd).Left = iMeldLeft(TheValue)
-                            LeftWs += 2
+                            WildTopN += 2
                         End If
                     End If
                 End If
@@ -94,9 +94,9 @@ Partial Public Class Table
                     If SetItUp.Cds(Crd).WhichMeld(Who) = TheValue Then
                         If Not (SetItUp.Cds(Crd).Rnk = SetItUp.Ranks.Two Or SetItUp.Cds(Crd).Rnk = SetItUp.Ranks.Joker) Then
                             SetItUp.PxCds(Crd).Left = iMeldLeft(TheValue)
-                            SetItUp.PxCds(Crd).Top = TopS
+                            SetItUp.PxCds(Crd).Top = NaturalTopN
                             SetItUp.PxCds(Crd).BringToFront()
-                            TopS += 2
+                            NaturalTopN += 2
                             SetItUp.PauseIt()
                         End If
                     End If

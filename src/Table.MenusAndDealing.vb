@@ -2,7 +2,7 @@ Imports Classic_CanastaII.SetItUp
 Partial Public Class Table
     Inherits Form
 
-    Private Sub ViewWinnersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VjewWinnersToolStripMenuItem.Click
+    Private Sub ViewWinnersToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ViewWinnersToolStripMenuItem.Click
         ' The three comparisons cover every case, so exactly one message shows; 0 against 0 falls
         ' under the equal case.
         If My.Settings.GamesWonS > My.Settings.GamesWonN Then MessageBox.Show(My.Settings.Sname & " You are winning the most games with games won " & My.Settings.GamesWonS & " against your opponent with games won " & My.Settings.GamesWonN, "Games played statistics.", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)
@@ -83,7 +83,7 @@ Partial Public Class Table
 
     End Sub
 
-    Private Sub BtmNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtmNew.Click
+    Private Sub BtnNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnNew.Click
         HandOver = True
         Results.Visible = False
         Results.SendToBack()

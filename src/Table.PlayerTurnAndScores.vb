@@ -130,15 +130,15 @@ Partial Public Class Table
         '   so system assumes they wish to discard.
 
         Dim J As Integer
-        Dim ColCards As Boolean = False
+        Dim CardsMelded As Boolean = False
 
         For J = 1 To 108
             If Cds(J).Pos = WH.MeldedS Then
-                ColCards = True
+                CardsMelded = True
                 Exit For
             End If
         Next
-        Return ColCards
+        Return CardsMelded
     End Function
 
 
@@ -151,10 +151,9 @@ Partial Public Class Table
         SortP()
 
         'Check cards melded and if min meld is not met
-        Dim CardsColl As Boolean = CheckCardsMeldedP()
         ' Cards are left in the meld area but the minimum meld is not met. GoBack is called and
         ' the state stays in melding.
-        If CardsColl And MinMeldMet(0) = False Then
+        If CheckCardsMeldedP() And MinMeldMet(0) = False Then
             GoBack()
             'so when error message is acknowledged, play continues to allow player to click on cards or stock
             PMeld = True
@@ -202,19 +201,19 @@ Partial Public Class Table
     ''' </summary>
     Private Function CanJMeld(TheMeld As Integer) As Boolean
         Dim PureMelded As Integer
-        Dim J As Boolean = True
+        Dim CanAdd As Boolean = True
         Dim Allowed As Integer
         PureMelded = Melds(TheMeld).TotMelded(0) - Melds(TheMeld).WildMelded(0)
         Allowed = Melds(TheMeld).WildMelded(0) + 1
         If Allowed > PureMelded Then
             MessageBox.Show(My.Settings.Sname + "you cannot add a wild card to this meld, it already has the maximum.", "Cannot add wild card", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            J = False
+            CanAdd = False
         ElseIf Melds(TheMeld).TotMelded(0) = 1 Then
             MessageBox.Show(My.Settings.Sname + "you cannot add a wild card to this meld as it only has 1 pure card.", "Cannot add wild card", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            J = False
+            CanAdd = False
         Else
         End If
-        Return J
+        Return CanAdd
     End Function
 
     ''' <summary>
@@ -388,11 +387,11 @@ Partial Public Class Table
         Dim TheCard As Integer = sender.Tag
         Dim K As Integer
         Dim LR3s As Integer
-        Dim BN As Integer
+        Dim BlackThreesMelded As Integer
         '  Exit this procedure if Not Pturn or if the computer clicks a card in hand.
         If Pturn = False Or Cds(TheCard).Pos = WH.NHand Or My.Settings.GameStarted = False Then Return
 
-        BN = 0
+        BlackThreesMelded = 0
 
         'Convert red Threes Wilds & establish potential points in case of a game out.
         EstablishPoints(WH.Phand)
@@ -462,7 +461,7 @@ Partial Public Class Table
                 End If
 
                 'Meld Black Threes if Last in hand
-                BN = 0
+                BlackThreesMelded = 0
                 ' Black threes can only be melded as the player's entire remaining hand, with a
                 ' canasta. They all go into meld 3 together, and the loop stops once the count of
                 ' threes has been moved.
@@ -475,8 +474,8 @@ Partial Public Class Table
                                     If Cds(LR3s).Rnk = Ranks.BlackThree Then
                                         VariablesForMeld(LR3s, 3, WH.Phand)
                                         SortaMeld(3, WH.Phand)
-                                        BN += 1
-                                        If BN = 3 Then Exit Sub
+                                        BlackThreesMelded += 1
+                                        If BlackThreesMelded = 3 Then Exit Sub
                                     End If
                                 End If
                             Next LR3s
@@ -491,7 +490,7 @@ Partial Public Class Table
                     End If
                 End If
                 'As above but for 4 black Threes last in hand
-                BN = 0
+                BlackThreesMelded = 0
                 If CardCount(3) = 4 And Cds(TheCard).Rnk = Ranks.BlackThree Then
                     If NCH(0) = 4 Then
                         If HasCanasta(0) Then
@@ -500,8 +499,8 @@ Partial Public Class Table
                                     If Cds(LR3s).Rnk = Ranks.BlackThree Then
                                         VariablesForMeld(LR3s, 3, WH.Phand)
                                         SortaMeld(3, WH.Phand)
-                                        BN += 1
-                                        If BN = 4 Then Exit Sub
+                                        BlackThreesMelded += 1
+                                        If BlackThreesMelded = 4 Then Exit Sub
                                     End If
                                 End If
                             Next LR3s

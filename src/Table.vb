@@ -23,11 +23,11 @@ Partial Public Class Table
 	Private HandOver As Boolean ' The hand is completed
 	Private HandScore(1) As Integer ' The number of points achieved in a hand
 	''' <summary>
-	''' This counter is Int16 while its neighbours are Integer. With Visual Basic's default overflow
+	''' These positions are Int16 while their neighbours are Integer. With Visual Basic's default overflow
 	''' checking, arithmetic that assigns a value above 32767 or below -32768 here throws
 	''' OverflowException.
 	''' </summary>
-	Private iMeldLeft(15) As Int16 ' The number of wild cards available to each side to meld
+	Private iMeldLeft(15) As Int16 ' The left edge (x) of each rank's meld column
 	Private MinMeldMet(1) As Boolean ' The Side has met the minimum meld requirement fot the game
 	Private MinMeld(1) As Integer ' The minimum number of points that a side needs to be allowed to meld 
 	Private NCH(1) As Integer ' The number of cards in each players hand
@@ -94,7 +94,7 @@ Partial Public Class Table
     Friend WithEvents Results As System.Windows.Forms.GroupBox
     Friend WithEvents LblNameP As System.Windows.Forms.Label
     Friend WithEvents LblNameR As System.Windows.Forms.Label
-	Friend WithEvents BtmNew As System.Windows.Forms.Button
+	Friend WithEvents BtnNew As System.Windows.Forms.Button
 	Friend WithEvents BtnSave As System.Windows.Forms.Button
 	Friend WithEvents LblGamePointsN As System.Windows.Forms.Label
     Friend WithEvents LblGamePointsP As System.Windows.Forms.Label

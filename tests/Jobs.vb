@@ -126,7 +126,7 @@ Public Class Jobs
                                                   Assert.Equal(CStr(Settings.TotalScoreS), x.LblGamePointsP.Text)
                                                   Assert.False(x.BtnSave.Visible)
                                                   Replies.Enqueue("Yes")
-                                                  ClickOn(x, "BtmNew_Click")
+                                                  ClickOn(x, "BtnNew_Click")
                                               End Sub)
         [When](AddressOf PlayersTurn, Sub(x)
                                            Assert.StartsWith("Yes/No question", Seen.Last())
@@ -142,7 +142,7 @@ Public Class Jobs
         [When](Function(x) x.Results.Visible, Sub(x)
                                                   Settings.TotalScoreS = 6000 : Settings.TotalScoreN = 6000
                                                   Replies.Enqueue("OK") : Replies.Enqueue("Yes") ' Yes: a game ended by mistake plays again, not End
-                                                  ClickOn(x, "BtmNew_Click")
+                                                  ClickOn(x, "BtnNew_Click")
                                               End Sub)
         [When](AddressOf PlayersTurn, Sub(x)
                                            Assert.StartsWith("Game Drawn - another round", Seen.Last())
