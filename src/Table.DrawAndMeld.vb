@@ -60,9 +60,9 @@ Partial Public Class Table
         ' Only a meld of seven or more cards counts as a canasta. It scores 500 when pure (no
         ' wilds) and 300 when mixed. BnsScore is reset at the top, so calling this again
         ' recomputes the totals instead of adding to them.
-        For MNum As Integer = 1 To 13     '  skip jokers and two in determining canasta
-            If MNum = 2 Then Continue For
-            If MNum = 3 Then Continue For
+        For MNum As Integer = Ranks.Ace To Ranks.King     '  skip jokers and two in determining canasta
+            If MNum = Ranks.Two Then Continue For
+            If MNum = Ranks.BlackThree Then Continue For
             If Melds(MNum).TotMelded(Who) >= 7 Then
                 If Melds(MNum).WildMelded(Who) = 0 Then         '  Pure Canasta
                     BnsScore(Who) += 500
@@ -230,7 +230,7 @@ Partial Public Class Table
         For J As Integer = 1 To 108
             CardCount(Cds(J).Rnk) = 0
         Next
-        For m As Integer = 1 To 15
+        For m As Integer = Ranks.Ace To Ranks.Joker
             PossibleMeldCard(m) = False
         Next
         PossiblePoints(Who) = 0
@@ -245,16 +245,16 @@ Partial Public Class Table
             If NCH(Who) = CardCount(Ranks.Ace) And
                 HasCanasta(Who) = False And
                 CardCount(Ranks.Ace) + Melds(Ranks.Ace).TotMelded(Who) = 7 Then
-                PossibleMeldCard(1) = False
+                PossibleMeldCard(Ranks.Ace) = False
             Else
                 PossiblePoints(Who) += CardCount(Ranks.Ace) * 20
-                PossibleMeldCard(1) = True
+                PossibleMeldCard(Ranks.Ace) = True
             End If
         End If
 
         ' Ranks 4 to 7 count 5 points each. Ranks 8 to 13 below count 10 points each. For example,
         ' three kings add 30.
-        For j As Integer = 4 To 7
+        For j As Integer = Ranks.Four To Ranks.Seven
             If CardCount(j) >= 3 Then
                 If NCH(Who) = CardCount(j) And
                     HasCanasta(Who) = False And
@@ -267,7 +267,7 @@ Partial Public Class Table
             End If
         Next
 
-        For j As Integer = 8 To 13
+        For j As Integer = Ranks.Eight To Ranks.King
             If CardCount(j) >= 3 Then
                 If NCH(Who) = CardCount(j) And
                     HasCanasta(Who) = False And
@@ -286,13 +286,13 @@ Partial Public Class Table
             If NCH(Who) = 1 And
                 HasCanasta(Who) = False And
                 CardCount(Ranks.Ace) + Melds(Ranks.Ace).TotMelded(Who) = 7 Then
-                PossibleMeldCard(1) = False
+                PossibleMeldCard(Ranks.Ace) = False
             Else
-                PossibleMeldCard(1) = True
+                PossibleMeldCard(Ranks.Ace) = True
             End If
         End If
 
-        For j As Integer = 4 To 13
+        For j As Integer = Ranks.Four To Ranks.King
             If NCH(Who) = 1 And
                 HasCanasta(Who) = False And
                 CardCount(j) + Melds(j).TotMelded(Who) = 7 Then
@@ -397,15 +397,14 @@ Partial Public Class Table
 
         If Who = WH.Phand Then
             Cds(TheCard).Pos = WH.MeldedS
-            ' MeldsMade is indexed 0 for south and 1 for north here, while the other arrays are
-            ' indexed by Who.
-            Melds(TheMeld).MeldsMade(0) = True
+            ' MeldsMade is indexed by the side named here, while the other arrays are indexed by Who.
+            Melds(TheMeld).MeldsMade(WH.Phand) = True
             PxCds(TheCard).Location = New Point(260, 370)
             PxCds(TheCard).BringToFront()
             PauseIt()
         Else
             Cds(TheCard).Pos = WH.MeldedN
-            Melds(TheMeld).MeldsMade(1) = True
+            Melds(TheMeld).MeldsMade(WH.NHand) = True
             PxCds(TheCard).Location = New Point(265, 170)
             PxCds(TheCard).BringToFront()
             PxCds(TheCard).Image = Cds(TheCard).Img
@@ -427,9 +426,9 @@ Partial Public Class Table
         End If
         If MinMeldMet(Who) = False Then
             If Who = WH.Phand Then
-                TSNMinMeld.Text = ("Min P " + CStr(MinMeld(0)))
+                TSNMinMeld.Text = ("Min P " + CStr(MinMeld(WH.Phand)))
             Else
-                TSNMinMeld.Text = ("Min N " + CStr(MinMeld(1)))
+                TSNMinMeld.Text = ("Min N " + CStr(MinMeld(WH.NHand)))
             End If
         End If
 

@@ -21,9 +21,10 @@ Partial Public Class Table
         ' depends on earlier state. The columns are roughly 57 px apart, from 4s at 59 through
         ' kings at 573, with aces (1) and threes (3) placed after the kings. Index 2 is not set
         ' here, and rank 2 gets no label further down.
-        iMeldLeft(4) = 59 : iMeldLeft(5) = 117 : iMeldLeft(6) = 173 : iMeldLeft(7) = 230
-        iMeldLeft(8) = 288 : iMeldLeft(9) = 345 : iMeldLeft(10) = 401 : iMeldLeft(11) = 458
-        iMeldLeft(12) = 516 : iMeldLeft(13) = 573 : iMeldLeft(1) = 628 : iMeldLeft(3) = 685
+        iMeldLeft(SetItUp.Ranks.Four) = 59 : iMeldLeft(SetItUp.Ranks.Five) = 117 : iMeldLeft(SetItUp.Ranks.Six) = 173
+        iMeldLeft(SetItUp.Ranks.Seven) = 230 : iMeldLeft(SetItUp.Ranks.Eight) = 288 : iMeldLeft(SetItUp.Ranks.Nine) = 345
+        iMeldLeft(SetItUp.Ranks.Ten) = 401 : iMeldLeft(SetItUp.Ranks.Jack) = 458 : iMeldLeft(SetItUp.Ranks.Queen) = 516
+        iMeldLeft(SetItUp.Ranks.King) = 573 : iMeldLeft(SetItUp.Ranks.Ace) = 628 : iMeldLeft(SetItUp.Ranks.BlackThree) = 685
 
         ' Every Who other than NHand takes this branch, so it reads only cards whose Pos is
         ' MeldedS.
@@ -110,7 +111,7 @@ Partial Public Class Table
             Case SetItUp.WH.NHand
                 ' Rank 2 has no label. Twos are handled as wild cards inside other melds, not as a
                 ' meld of their own.
-                If Not (TheValue = 2) Then
+                If Not (TheValue = SetItUp.Ranks.Two) Then
                     Select Case TheValue
                         ' Every rank case from 4 to 13 and aces follows the same four steps, and
                         ' their order matters. First, the label is made visible. Next, it is set
@@ -118,7 +119,7 @@ Partial Public Class Table
                         ' Aquamarine. Finally, either of the two seven-card checks overrides that
                         ' text and colour. For example, 5 cards with 1 wild shows "Mix 5 Wild 1"
                         ' on Aquamarine.
-                        Case 4
+                        Case SetItUp.Ranks.Four
                             LblFoursN.Visible = True
                             ' Below seven cards the colour is the same in both branches, so only
                             ' the text tells a mixed meld from a pure one.
@@ -144,7 +145,7 @@ Partial Public Class Table
                                 LblFoursN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblFoursN.BackColor = Color.OrangeRed
                             End If
-                        Case 5
+                        Case SetItUp.Ranks.Five
                             LblFivesN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblFivesN.BackColor = Color.Aquamarine
@@ -161,7 +162,7 @@ Partial Public Class Table
                                 LblFivesN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblFivesN.BackColor = Color.OrangeRed
                             End If
-                        Case 6
+                        Case SetItUp.Ranks.Six
                             LblSixesN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblSixesN.BackColor = Color.Aquamarine
@@ -178,7 +179,7 @@ Partial Public Class Table
                                 LblSixesN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblSixesN.BackColor = Color.OrangeRed
                             End If
-                        Case 7
+                        Case SetItUp.Ranks.Seven
                             LblSevenN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblSevenN.BackColor = Color.Aquamarine
@@ -195,7 +196,7 @@ Partial Public Class Table
                                 LblSevenN.Text = "PureCan" & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblSevenN.BackColor = Color.OrangeRed
                             End If
-                        Case 8
+                        Case SetItUp.Ranks.Eight
                             LblEightsN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblEightsN.BackColor = Color.Aquamarine
@@ -212,7 +213,7 @@ Partial Public Class Table
                                 LblEightsN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblEightsN.BackColor = Color.OrangeRed
                             End If
-                        Case 9
+                        Case SetItUp.Ranks.Nine
                             LblNinesN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblNinesN.BackColor = Color.Aquamarine
@@ -229,7 +230,7 @@ Partial Public Class Table
                                 LblNinesN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblNinesN.BackColor = Color.OrangeRed
                             End If
-                        Case 10
+                        Case SetItUp.Ranks.Ten
                             LblTensN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblTensN.BackColor = Color.Aquamarine
@@ -246,7 +247,7 @@ Partial Public Class Table
                                 LblTensN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblTensN.BackColor = Color.OrangeRed
                             End If
-                        Case 11
+                        Case SetItUp.Ranks.Jack
                             LblJacksN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblJacksN.BackColor = Color.Aquamarine
@@ -263,7 +264,7 @@ Partial Public Class Table
                                 LblJacksN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblJacksN.BackColor = Color.OrangeRed
                             End If
-                        Case 12
+                        Case SetItUp.Ranks.Queen
                             LblQueenN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblQueenN.BackColor = Color.Aquamarine
@@ -280,7 +281,7 @@ Partial Public Class Table
                                 LblQueenN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblQueenN.BackColor = Color.OrangeRed
                             End If
-                        Case 13
+                        Case SetItUp.Ranks.King
                             LblKingsN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblKingsN.BackColor = Color.Aquamarine
@@ -297,7 +298,7 @@ Partial Public Class Table
                                 LblKingsN.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblKingsN.BackColor = Color.OrangeRed
                             End If
-                        Case 1
+                        Case SetItUp.Ranks.Ace
                             LblAcesN.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblAcesN.BackColor = Color.Aquamarine
@@ -317,7 +318,7 @@ Partial Public Class Table
                         ' Threes get a card count only. There is no mixed or pure state, no
                         ' canasta check and no colour change, so the back colour stays whatever it
                         ' was before.
-                        Case 3
+                        Case SetItUp.Ranks.BlackThree
                             LBlBlackThreesN.Visible = True
                             LBlBlackThreesN.Text = "Cards:- " & SetItUp.Melds(TheValue).TotMelded(Who)
                     End Select
@@ -325,12 +326,12 @@ Partial Public Class Table
             Case SetItUp.WH.Phand
                 ' The lower side follows the same rules as the upper side: rank 2 is skipped and
                 ' threes show only a count.
-                If Not (TheValue = 2) Then
+                If Not (TheValue = SetItUp.Ranks.Two) Then
                     Select Case TheValue
                         ' This case sequence matches the upper side rank for rank: first visible,
                         ' then Mix or Pure on Aquamarine, then the seven-card override to Yellow
                         ' or OrangeRed.
-                        Case 4
+                        Case SetItUp.Ranks.Four
                             LblFoursS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblFoursS.BackColor = Color.Aquamarine
@@ -347,7 +348,7 @@ Partial Public Class Table
                                 LblFoursS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblFoursS.BackColor = Color.OrangeRed
                             End If
-                        Case 5
+                        Case SetItUp.Ranks.Five
                             LblFivesS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblFivesS.BackColor = Color.Aquamarine
@@ -364,7 +365,7 @@ Partial Public Class Table
                                 LblFivesS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblFivesS.BackColor = Color.OrangeRed
                             End If
-                        Case 6
+                        Case SetItUp.Ranks.Six
                             LblSixesS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblSixesS.BackColor = Color.Aquamarine
@@ -381,7 +382,7 @@ Partial Public Class Table
                                 LblSixesS.Text = "PureCan" & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblSixesS.BackColor = Color.OrangeRed
                             End If
-                        Case 7
+                        Case SetItUp.Ranks.Seven
                             LblSevensS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblSevensS.BackColor = Color.Aquamarine
@@ -398,7 +399,7 @@ Partial Public Class Table
                                 LblSevensS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblSevensS.BackColor = Color.OrangeRed
                             End If
-                        Case 8
+                        Case SetItUp.Ranks.Eight
                             LblEightsS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblEightsS.BackColor = Color.Aquamarine
@@ -415,7 +416,7 @@ Partial Public Class Table
                                 LblEightsS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblEightsS.BackColor = Color.OrangeRed
                             End If
-                        Case 9
+                        Case SetItUp.Ranks.Nine
                             LblNinesS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblNinesS.BackColor = Color.Aquamarine
@@ -432,7 +433,7 @@ Partial Public Class Table
                                 LblNinesS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblNinesS.BackColor = Color.OrangeRed
                             End If
-                        Case 10
+                        Case SetItUp.Ranks.Ten
                             LblTensS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblTensS.BackColor = Color.Aquamarine
@@ -449,7 +450,7 @@ Partial Public Class Table
                                 LblTensS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblTensS.BackColor = Color.OrangeRed
                             End If
-                        Case 11
+                        Case SetItUp.Ranks.Jack
                             LblJacksS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblJacksS.BackColor = Color.Aquamarine
@@ -466,7 +467,7 @@ Partial Public Class Table
                                 LblJacksS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblJacksS.BackColor = Color.OrangeRed
                             End If
-                        Case 12
+                        Case SetItUp.Ranks.Queen
                             LblQueensS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblQueensS.BackColor = Color.Aquamarine
@@ -483,7 +484,7 @@ Partial Public Class Table
                                 LblQueensS.Text = "PureCan " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblQueensS.BackColor = Color.OrangeRed
                             End If
-                        Case 13
+                        Case SetItUp.Ranks.King
                             LblKingsS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblKingsS.BackColor = Color.Aquamarine
@@ -500,7 +501,7 @@ Partial Public Class Table
                                 LblKingsS.Text = "Pure Can " & SetItUp.Melds(TheValue).TotMelded(Who) & " Wild " & SetItUp.Melds(TheValue).WildMelded(Who)
                                 LblKingsS.BackColor = Color.OrangeRed
                             End If
-                        Case 1
+                        Case SetItUp.Ranks.Ace
                             LblAcesS.Visible = True
                             If SetItUp.Melds(TheValue).WildMelded(Who) > 0 Then
                                 LblAcesS.BackColor = Color.Aquamarine
@@ -519,7 +520,7 @@ Partial Public Class Table
                             End If
                         ' As on the other side, the threes label shows only TotMelded with no
                         ' colour change.
-                        Case 3
+                        Case SetItUp.Ranks.BlackThree
                             LblBlackThreesS.Visible = True
                             LblBlackThreesS.Text = "Cards:- " & SetItUp.Melds(TheValue).TotMelded(Who)
                     End Select
@@ -535,9 +536,9 @@ Partial Public Class Table
         ' figures already include any canasta completed by this meld.
         GetBonusScores(Who)
         PrintScores(Who)
-        ' When NCH(0) is zero, the player turn flags Pturn, PTakeCard and PMeld are all cleared.
+        ' When the player's hand is empty, the turn flags Pturn, PTakeCard and PMeld are all cleared.
         ' Otherwise they are left as they are.
-        If NCH(0) = 0 Then
+        If NCH(WH.Phand) = 0 Then
             Pturn = False : PTakeCard = False
             PTakeCard = False
             PMeld = False

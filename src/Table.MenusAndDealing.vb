@@ -185,7 +185,7 @@ Partial Public Class Table
         ' As above, the final pass leaves every meld array with one slot per side, indices 0 and
         ' 1.
         For TheSideN = 0 To 1
-            For TheLayN = 1 To 13
+            For TheLayN = Ranks.Ace To Ranks.King
                 ReDim Melds(TheLayN).CanMixed(TheSideN)
                 ReDim Melds(TheLayN).CanPure(TheSideN)
                 ReDim Melds(TheLayN).MeldsMade(TheSideN)
@@ -266,8 +266,8 @@ Partial Public Class Table
 
 
     Private Sub SortP()
-        NCH(0) = 0
-        PtsHand(0) = 0
+        NCH(WH.Phand) = 0
+        PtsHand(WH.Phand) = 0
         Dim Cnt1 As Integer = 20
         For i = 1 To 108
 
@@ -278,10 +278,10 @@ Partial Public Class Table
                 PxCds(i).Image = Cds(i).Img
                 PxCds(i).BringToFront()
                 Cnt1 = Cnt1 + 30
-                NCH(0) += 1
-                PtsHand(0) += Cds(i).Pts
-                TSNumCardsInHand.Text = "Cds.Hnd. " & NCH(0)
-                TSSPointsHand.Text = "Pts.Hnd. " & PtsHand(0)
+                NCH(WH.Phand) += 1
+                PtsHand(WH.Phand) += Cds(i).Pts
+                TSNumCardsInHand.Text = "Cds.Hnd. " & NCH(WH.Phand)
+                TSSPointsHand.Text = "Pts.Hnd. " & PtsHand(WH.Phand)
             End If
         Next i
     End Sub
@@ -307,8 +307,8 @@ Partial Public Class Table
     End Sub
 
     Private Sub SortN()
-        NCH(1) = 0
-        PtsHand(1) = 0
+        NCH(WH.NHand) = 0
+        PtsHand(WH.NHand) = 0
         Dim cnt = 2
         For i = 1 To 108
             ' North cards are drawn face down and overlap 5 pixels apart; their points are
@@ -318,9 +318,9 @@ Partial Public Class Table
                 PxCds(i).Location = New Point(cnt, 61)
                 PxCds(i).BringToFront()
                 cnt = cnt + 5
-                NCH(1) += 1
-                PtsHand(1) += Cds(i).Pts
-                TSNNumCardHand.Text = "Cards Hand: " & NCH(1)
+                NCH(WH.NHand) += 1
+                PtsHand(WH.NHand) += Cds(i).Pts
+                TSNNumCardHand.Text = "Cards Hand: " & NCH(WH.NHand)
             End If
         Next i
     End Sub
@@ -380,21 +380,20 @@ Partial Public Class Table
     Private Sub GetMeldScores(ByVal Who As WH)
         HandScore(Who) = 0
         Select Case Who
-            ' Case 0 fills HandScore(0) and prints for WH.Phand, and Case 1 fills HandScore(1) for
-            ' WH.NHand, so this relies on WH.Phand being 0 and WH.NHand being 1. Any other Who
-            ' only zeroes its score.
-            Case 0
+            ' Only the player's and North's melded cards are counted. Any other Who only zeroes its
+            ' score.
+            Case WH.Phand
                 For FCard = 1 To 108
                     If Cds(FCard).Pos = WH.MeldedS Then
-                        HandScore(0) += Cds(FCard).Pts
+                        HandScore(WH.Phand) += Cds(FCard).Pts
                     End If
 
                 Next FCard
                 PrintScores(WH.Phand)
-            Case 1
+            Case WH.NHand
                 For FCard = 1 To 108
                     If Cds(FCard).Pos = WH.MeldedN Then
-                        HandScore(1) += Cds(FCard).Pts
+                        HandScore(WH.NHand) += Cds(FCard).Pts
                     End If
                 Next FCard
                 PrintScores(WH.NHand)

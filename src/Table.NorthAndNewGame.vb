@@ -54,7 +54,7 @@ Partial Public Class Table
                         If Who = WH.Phand Then
                             ' For the player, the whole loop ends as soon as this rank's meld
                             ' totals three cards, so any further matching cards stay in the hand.
-                            If Melds(Cds(T).Rnk).TotMelded(0) = 3 Then Exit For
+                            If Melds(Cds(T).Rnk).TotMelded(WH.Phand) = 3 Then Exit For
                         End If
                         ' The card leaves the hand for the meld, so its rank count drops before it
                         ' is melded.
@@ -141,11 +141,11 @@ Partial Public Class Table
         Dim RepeatMeld As Integer
         EstablishPoints(WH.NHand)
         ' Until the minimum meld is met, nothing is melded unless the possible points reach it.
-        If Not MinMeldMet(1) Then
-            If PossiblePoints(1) < MinMeld(1) Then Exit Sub
+        If Not MinMeldMet(WH.NHand) Then
+            If PossiblePoints(WH.NHand) < MinMeld(WH.NHand) Then Exit Sub
         End If
         ' Melding must not leave one card in the hand without a canasta, so the bot holds off.
-        If Not HasCanasta(1) And NCH(1) = 1 Then
+        If Not HasCanasta(WH.NHand) And NCH(WH.NHand) = 1 Then
             PrtIns(" cannot Meld one card as no Canasta made.")
             Exit Sub
         End If
@@ -155,7 +155,7 @@ Partial Public Class Table
 
             If Not Countera = Ranks.Two And Not Countera = Ranks.BlackThree _
             Then
-                If HasCanasta(1) Then
+                If HasCanasta(WH.NHand) Then
                     If PossibleMeldCard(Countera) Then
                         MeldCardsHand(WH.NHand, Countera)
                         SortN()
@@ -174,11 +174,11 @@ Partial Public Class Table
             Then
                 ' Before a canasta exists, the bot melds only from four or more cards and stops
                 ' once one card remains, so it keeps a card to discard.
-                If Not HasCanasta(1) And NCH(1) >= 4 Then
+                If Not HasCanasta(WH.NHand) And NCH(WH.NHand) >= 4 Then
                     If PossibleMeldCard(Counterb) Then
                         MeldCardsHand(WH.NHand, Counterb)
                         SortN()
-                        If NCH(1) = 1 Then Exit For
+                        If NCH(WH.NHand) = 1 Then Exit For
                     End If
                 End If
             End If
@@ -186,7 +186,7 @@ Partial Public Class Table
         ' This pass chooses only which meld receives a wild card. Zero means none was found.
         RepeatMeld = 0
         EstablishPoints(WH.NHand)
-        If NCH(1) = 1 Then Exit Sub
+        If NCH(WH.NHand) = 1 Then Exit Sub
 
         If CardCount(Ranks.Joker) > 0 Or CardCount(Ranks.Two) > 0 Then
             For Counterc = Ranks.Ace To Ranks.King
@@ -194,11 +194,11 @@ Partial Public Class Table
                  Then
                     ' This looks for a meld of this bot hand with four or five cards, fewer than
                     ' three wilds and at least one natural, to take one more wild card.
-                    If Not Melds(Counterc).WildMelded(1) >= 3 And
-                            Melds(Counterc).TotMelded(1) > 3 And
-                            Melds(Counterc).TotMelded(1) < 6 Then
-                        If Melds(Counterc).WildMelded(1) < _
-                         Melds(Counterc).TotMelded(1) Then
+                    If Not Melds(Counterc).WildMelded(WH.NHand) >= 3 And
+                            Melds(Counterc).TotMelded(WH.NHand) > 3 And
+                            Melds(Counterc).TotMelded(WH.NHand) < 6 Then
+                        If Melds(Counterc).WildMelded(WH.NHand) < _
+                         Melds(Counterc).TotMelded(WH.NHand) Then
                             RepeatMeld = Counterc
                             Exit For
                         End If
@@ -207,7 +207,7 @@ Partial Public Class Table
             Next
         End If
         EstablishPoints(WH.NHand)
-        If NCH(1) = 1 Then Exit Sub
+        If NCH(WH.NHand) = 1 Then Exit Sub
 
         'if possible repeat an existing meld.
         If RepeatMeld > 0 Then
@@ -215,10 +215,10 @@ Partial Public Class Table
                 If Cds(V).Pos = WH.NHand Then
                     'IF TOTAL CARDS ALREADY MELDED EXCEEDS TOTAL MELDED BY WILD CARDS.
                     '3 is max cards allowed to be meld when repeating a meld.
-                    If Melds(RepeatMeld).WildMelded(1) + 1 <= _
-                    Melds(RepeatMeld).TotMelded(1) - _
-                     Melds(RepeatMeld).WildMelded(1) Then
-                        If Melds(RepeatMeld).WildMelded(1) + 1 <= _
+                    If Melds(RepeatMeld).WildMelded(WH.NHand) + 1 <= _
+                    Melds(RepeatMeld).TotMelded(WH.NHand) - _
+                     Melds(RepeatMeld).WildMelded(WH.NHand) Then
+                        If Melds(RepeatMeld).WildMelded(WH.NHand) + 1 <= _
                          3 Then
                             AddWildMeld(V, RepeatMeld, WH.NHand)
                             Exit For
@@ -228,17 +228,17 @@ Partial Public Class Table
             Next
         End If
         EstablishPoints(WH.NHand)
-        If NCH(1) = 1 Then Exit Sub
+        If NCH(WH.NHand) = 1 Then Exit Sub
 
         RepeatMeld = 0
         If (CardCount(Ranks.Joker) > 0 Or CardCount(Ranks.Two) > 0) _
-         And HasCanasta(1) And NCH(1) <= 3 Then
+         And HasCanasta(WH.NHand) And NCH(WH.NHand) <= 3 Then
             ' U runs over the rank values 1 to 13.
-            For U = 1 To 13
+            For U = Ranks.Ace To Ranks.King
                 If Not U = Ranks.Two And Not U = Ranks.BlackThree Then
-                    If Not Melds(U).WildMelded(1) >= 3 Then
-                        If Melds(U).WildMelded(1) < _
-                         Melds(U).TotMelded(1) Then
+                    If Not Melds(U).WildMelded(WH.NHand) >= 3 Then
+                        If Melds(U).WildMelded(WH.NHand) < _
+                         Melds(U).TotMelded(WH.NHand) Then
                             RepeatMeld = U
                             Exit For
                         End If
@@ -247,14 +247,14 @@ Partial Public Class Table
             Next
         End If
         EstablishPoints(WH.NHand)
-        If NCH(1) = 1 Then Exit Sub
+        If NCH(WH.NHand) = 1 Then Exit Sub
 
         'if possible start new meld
         If RepeatMeld > 0 Then
-            If Melds(RepeatMeld).WildMelded(1) + 1 <= _
+            If Melds(RepeatMeld).WildMelded(WH.NHand) + 1 <= _
              3 Then
                 For X = 1 To 12
-                    If Not HasCanasta(1) And NCH(1) = 1 Then Exit Sub
+                    If Not HasCanasta(WH.NHand) And NCH(WH.NHand) = 1 Then Exit Sub
                     If Cds(X).Pos = WH.NHand Then
                         AddWildMeld(X, RepeatMeld, WH.NHand)
                         Exit For
@@ -276,11 +276,11 @@ Partial Public Class Table
         Dim V As Integer
         Dim W As Integer
         Dim X As Integer
-        If NCH(1) = 0 Then Exit Sub
+        If NCH(WH.NHand) = 0 Then Exit Sub
         ' With one card left and no canasta, the bot does not discard, so its hand never empties
         ' without a canasta.
-        If NCH(1) = 1 Then
-            If Not HasCanasta(1) Then
+        If NCH(WH.NHand) = 1 Then
+            If Not HasCanasta(WH.NHand) Then
                 PrtIns(" cannot discard one card- no Canasta.")
                 Exit Sub
             End If
@@ -292,7 +292,7 @@ Partial Public Class Table
                 If Cds(J).Rnk = Ranks.BlackThree Then
                     ' A black three is discarded first, but only once the pile holds four or more
                     ' cards and the player has met the minimum meld.
-                    If NCD >= 4 And MinMeldMet(0) Then
+                    If NCD >= 4 And MinMeldMet(WH.Phand) Then
                         MakeDiscard(WH.NHand, J)
                         Exit Sub
                     End If
@@ -305,7 +305,7 @@ Partial Public Class Table
                 And Not Cds(K).Rnk = Ranks.BlackThree Then
                     ' A single card is discarded first from ranks the player has not melded. This
                     ' keeps cards the player can add to a meld off the pile.
-                    If CardCount(Cds(K).Rnk) = 1 And Not Melds(Cds(K).Rnk).MeldsMade(0) Then
+                    If CardCount(Cds(K).Rnk) = 1 And Not Melds(Cds(K).Rnk).MeldsMade(WH.Phand) Then
                         MakeDiscard(WH.NHand, K)
                         Exit Sub
                     End If
@@ -320,7 +320,7 @@ Partial Public Class Table
                     ' Next comes a rank held three times that the player has not melded. The later
                     ' loops drop the player-meld check and then the pair and triple preferences. A
                     ' wild card is thrown only when nothing else is left.
-                    If CardCount(Cds(L).Rnk) = 3 And Not Melds(Cds(L).Rnk).MeldsMade(0) Then
+                    If CardCount(Cds(L).Rnk) = 3 And Not Melds(Cds(L).Rnk).MeldsMade(WH.Phand) Then
                         MakeDiscard(WH.NHand, L)
                         Exit Sub
                     End If
@@ -406,11 +406,11 @@ Partial Public Class Table
             GetMinMeld(WH.Phand)
             GetMinMeld(WH.NHand)
             If Pturn Then
-                TSNMinMeld.Text = "Min Meld P. " & MinMeld(0)
+                TSNMinMeld.Text = "Min Meld P. " & MinMeld(WH.Phand)
                 PrtIns(" " & My.Settings.NName & " dealing  you to play first.")
                 DealEm(WH.NHand)
             Else
-                TSNMinMeld.Text = "Min Meld N. " & MinMeld(1)
+                TSNMinMeld.Text = "Min Meld N. " & MinMeld(WH.NHand)
                 PrtIns(" you are dealing " & My.Settings.NName & " to play first.")
                 DealEm(WH.Phand)
             End If
@@ -418,12 +418,12 @@ Partial Public Class Table
             SortN()
             CompactDeck()
             ' A hand ends when the stock runs out, either hand empties, or GameStarted is cleared.
-            Do While NCDk > 0 And NCH(0) > 0 And NCH(1) > 0 And _
+            Do While NCDk > 0 And NCH(WH.Phand) > 0 And NCH(WH.NHand) > 0 And _
             My.Settings.GameStarted
                 If Pturn Then  'human player option.
                     DiscardFrozen(WH.Phand)
-                    If Not MinMeldMet(0) Then
-                        TSNMinMeld.Text = "Min Meld P. " & MinMeld(0)
+                    If Not MinMeldMet(WH.Phand) Then
+                        TSNMinMeld.Text = "Min Meld P. " & MinMeld(WH.Phand)
                         PrtIns(" no min meld met -must click Stock for two cards.")
                         PTakeCard = True
                     Else
@@ -441,13 +441,13 @@ Partial Public Class Table
                     Loop While Pturn
                 Else
                     DiscardFrozen(WH.NHand)
-                    TSNMinMeld.Text = "Min Meld N. " & MinMeld(1)
+                    TSNMinMeld.Text = "Min Meld N. " & MinMeld(WH.NHand)
                     ' If the player went out on the last turn, the computer does not play.
-                    If NCH(0) = 0 Then Exit Do
+                    If NCH(WH.Phand) = 0 Then Exit Do
                     EstablishPoints(WH.NHand)
                     ' The bot takes the pile only when the pile may be taken and its own minimum
                     ' meld is met. Otherwise it draws two from the stock.
-                    If CanTakeTheDiscard(WH.NHand) And MinMeldMet(1) Then
+                    If CanTakeTheDiscard(WH.NHand) And MinMeldMet(WH.NHand) Then
                         LblInstructions.Text = My.Settings.NName & " taking Discard card."
                         TakeDiscardPile(WH.NHand)
                         EstablishPoints(WH.NHand)

@@ -35,7 +35,7 @@ Partial Public Class Table
         SortAhand(WH.NHand)
 
         'turn over cards left in hand and move them along so as not to obscure the score.
-        If NCH(1) > 0 Then
+        If NCH(WH.NHand) > 0 Then
             ' Cards are indexed 1 to 108. Cards still in the computer's hand are turned face up
             ' and shifted 20 pixels right. This is skipped when the computer has no cards left.
             For J = 1 To 108
@@ -51,41 +51,41 @@ Partial Public Class Table
         GetBonusScores(WH.NHand)
         ' The labels show counts times value. For example, 2 pure canastas show 1000 and 1 mixed
         ' canasta shows 300.
-        LblCanPureP.Text = CStr(BnsCanPure(0) * 500)
-        LblCanPureN.Text = CStr(BnsCanPure(1) * 500)
-        LblCanMixedP.Text = CStr(BnsCanMix(0) * 300)
-        LblCanMixedN.Text = CStr(BnsCanMix(1) * 300)
-        LblPointsHandP.Text = CStr(PtsHand(0))
-        LblPointsHandN.Text = CStr(PtsHand(1))
-        LblRedThreesP.Text = CStr(BnsRed3(0))
-        LblRedThreesN.Text = CStr(BnsRed3(1))
+        LblCanPureP.Text = CStr(BnsCanPure(WH.Phand) * 500)
+        LblCanPureN.Text = CStr(BnsCanPure(WH.NHand) * 500)
+        LblCanMixedP.Text = CStr(BnsCanMix(WH.Phand) * 300)
+        LblCanMixedN.Text = CStr(BnsCanMix(WH.NHand) * 300)
+        LblPointsHandP.Text = CStr(PtsHand(WH.Phand))
+        LblPointsHandN.Text = CStr(PtsHand(WH.NHand))
+        LblRedThreesP.Text = CStr(BnsRed3(WH.Phand))
+        LblRedThreesN.Text = CStr(BnsRed3(WH.NHand))
 
         ' A side with no cards left gets 100. If both hands are empty, both get it.
-        If NCH(0) = 0 Then
-            OutFirstBns(0) = 100
-            LblOutFirstP.Text = CStr(OutFirstBns(0))
+        If NCH(WH.Phand) = 0 Then
+            OutFirstBns(WH.Phand) = 100
+            LblOutFirstP.Text = CStr(OutFirstBns(WH.Phand))
         End If
 
-        If NCH(1) = 0 Then
-            OutFirstBns(1) = 100
-            LblOutFirstN.Text = CStr(OutFirstBns(1))
+        If NCH(WH.NHand) = 0 Then
+            OutFirstBns(WH.NHand) = 100
+            LblOutFirstN.Text = CStr(OutFirstBns(WH.NHand))
         End If
 
         'Individual scores into totals.
-        My.Settings.TotalScoreS += (BnsScore(0) + OutFirstBns(0) + HandScore(0) - PtsHand(0))
-        My.Settings.TotalScoreN += (BnsScore(1) + OutFirstBns(1) + HandScore(1) - PtsHand(1))
+        My.Settings.TotalScoreS += (BnsScore(WH.Phand) + OutFirstBns(WH.Phand) + HandScore(WH.Phand) - PtsHand(WH.Phand))
+        My.Settings.TotalScoreN += (BnsScore(WH.NHand) + OutFirstBns(WH.NHand) + HandScore(WH.NHand) - PtsHand(WH.NHand))
         My.Settings.Save()
         '  Points of this hand
-        PtsG(0) = BnsScore(0) + OutFirstBns(0) + HandScore(0) - PtsHand(0)
-        PtsG(1) = BnsScore(1) + OutFirstBns(1) + HandScore(1) - PtsHand(1)
-        LBlHandTotalP.Text = CStr(PtsG(0))
-        LblHandTotalN.Text = CStr(PtsG(1))
+        PtsG(WH.Phand) = BnsScore(WH.Phand) + OutFirstBns(WH.Phand) + HandScore(WH.Phand) - PtsHand(WH.Phand)
+        PtsG(WH.NHand) = BnsScore(WH.NHand) + OutFirstBns(WH.NHand) + HandScore(WH.NHand) - PtsHand(WH.NHand)
+        LBlHandTotalP.Text = CStr(PtsG(WH.Phand))
+        LblHandTotalN.Text = CStr(PtsG(WH.NHand))
 
         LblGamePointsP.Text = CStr(My.Settings.TotalScoreS)
         LblGamePointsN.Text = CStr(My.Settings.TotalScoreN)
 
-        LblCardPointsP.Text = CStr(HandScore(0))
-        LblCardPointsN.Text = CStr(HandScore(1))
+        LblCardPointsP.Text = CStr(HandScore(WH.Phand))
+        LblCardPointsN.Text = CStr(HandScore(WH.NHand))
 
         LblNameP.Text = My.Settings.Sname
         LblNameR.Text = My.Settings.NName
@@ -101,7 +101,7 @@ Partial Public Class Table
             PtsHand(N) = 0
         Next N
         ' Equal hand points fall to the Else branch and are reported as a player win.
-        If PtsG(1) > PtsG(0) Then
+        If PtsG(WH.NHand) > PtsG(WH.Phand) Then
             LblInfoScores.Text = "Sorry, " + My.Settings.NName + "beat you this hand. See scores above."
         Else
             LblInfoScores.Text = "Well done, you won this hand.See scores above."
@@ -153,7 +153,7 @@ Partial Public Class Table
         'Check cards melded and if min meld is not met
         ' Cards are left in the meld area but the minimum meld is not met. GoBack is called and
         ' the state stays in melding.
-        If CheckCardsMeldedP() And MinMeldMet(0) = False Then
+        If CheckCardsMeldedP() And MinMeldMet(WH.Phand) = False Then
             GoBack()
             'so when error message is acknowledged, play continues to allow player to click on cards or stock
             PMeld = True
@@ -180,8 +180,8 @@ Partial Public Class Table
         End If
         ' The meld is marked mixed and its wild count is raised before VariablesForMeld moves the
         ' card. CanJMeld reads WildMelded the next time a wild is added.
-        Melds(MN).MixedMeld(0) = True
-        Melds(MN).WildMelded(0) += 1
+        Melds(MN).MixedMeld(WH.Phand) = True
+        Melds(MN).WildMelded(WH.Phand) += 1
         VariablesForMeld(WildToMeld, MN, WH.Phand)
         SortaMeld(MN, WH.Phand)
         SortAhand(WH.Phand)
@@ -203,12 +203,12 @@ Partial Public Class Table
         Dim PureMelded As Integer
         Dim CanAdd As Boolean = True
         Dim Allowed As Integer
-        PureMelded = Melds(TheMeld).TotMelded(0) - Melds(TheMeld).WildMelded(0)
-        Allowed = Melds(TheMeld).WildMelded(0) + 1
+        PureMelded = Melds(TheMeld).TotMelded(WH.Phand) - Melds(TheMeld).WildMelded(WH.Phand)
+        Allowed = Melds(TheMeld).WildMelded(WH.Phand) + 1
         If Allowed > PureMelded Then
             MessageBox.Show(My.Settings.Sname + "you cannot add a wild card to this meld, it already has the maximum.", "Cannot add wild card", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CanAdd = False
-        ElseIf Melds(TheMeld).TotMelded(0) = 1 Then
+        ElseIf Melds(TheMeld).TotMelded(WH.Phand) = 1 Then
             MessageBox.Show(My.Settings.Sname + "you cannot add a wild card to this meld as it only has 1 pure card.", "Cannot add wild card", MessageBoxButtons.OK, MessageBoxIcon.Error)
             CanAdd = False
         Else
@@ -221,99 +221,99 @@ Partial Public Class Table
     ''' of that rank. A refusal only re-sorts the hand.
     ''' </summary>
     Private Sub LblFoursS_Click(sender As System.Object, e As System.EventArgs) Handles LblFoursS.Click
-        If CanJMeld(4) = False Then
+        If CanJMeld(Ranks.Four) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(4)
+        ActionLblClicked(Ranks.Four)
     End Sub
 
     Private Sub LblFivesS_Click(sender As System.Object, e As System.EventArgs) Handles LblFivesS.Click
-        If CanJMeld(5) = False Then
+        If CanJMeld(Ranks.Five) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(5)
+        ActionLblClicked(Ranks.Five)
     End Sub
 
     Private Sub LblSixesS_Click(sender As System.Object, e As System.EventArgs) Handles LblSixesS.Click
-        If CanJMeld(6) = False Then
+        If CanJMeld(Ranks.Six) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(6)
+        ActionLblClicked(Ranks.Six)
     End Sub
 
     Private Sub LblSevensS_Click(sender As System.Object, e As System.EventArgs) Handles LblSevensS.Click
-        If CanJMeld(7) = False Then
+        If CanJMeld(Ranks.Seven) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(7)
+        ActionLblClicked(Ranks.Seven)
     End Sub
 
     Private Sub LblEightsS_Click(sender As System.Object, e As System.EventArgs) Handles LblEightsS.Click
-        If CanJMeld(8) = False Then
+        If CanJMeld(Ranks.Eight) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(8)
+        ActionLblClicked(Ranks.Eight)
     End Sub
 
     Private Sub LblNinesS_Click(sender As System.Object, e As System.EventArgs) Handles LblNinesS.Click
-        If CanJMeld(9) = False Then
+        If CanJMeld(Ranks.Nine) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(9)
+        ActionLblClicked(Ranks.Nine)
     End Sub
 
     Private Sub LblTensS_Click(sender As System.Object, e As System.EventArgs) Handles LblTensS.Click
-        If CanJMeld(10) = False Then
+        If CanJMeld(Ranks.Ten) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(10)
+        ActionLblClicked(Ranks.Ten)
     End Sub
 
     Private Sub LblJacksS_Click(sender As System.Object, e As System.EventArgs) Handles LblJacksS.Click
-        If CanJMeld(11) = False Then
+        If CanJMeld(Ranks.Jack) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(11)
+        ActionLblClicked(Ranks.Jack)
     End Sub
 
     Private Sub LblQueensS_Click(sender As System.Object, e As System.EventArgs) Handles LblQueensS.Click
-        If CanJMeld(12) = False Then
+        If CanJMeld(Ranks.Queen) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(12)
+        ActionLblClicked(Ranks.Queen)
     End Sub
 
     Private Sub LblKingsS_Click(sender As System.Object, e As System.EventArgs) Handles LblKingsS.Click
-        If CanJMeld(13) = False Then
+        If CanJMeld(Ranks.King) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(13)
+        ActionLblClicked(Ranks.King)
     End Sub
 
     Private Sub LblAcesS_Click_1(sender As System.Object, e As System.EventArgs) Handles LblAcesS.Click
-        If CanJMeld(1) = False Then
+        If CanJMeld(Ranks.Ace) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(1)
+        ActionLblClicked(Ranks.Ace)
     End Sub
 
     Private Sub LblAcesS_Click(sender As Object, e As EventArgs)
-        If CanJMeld(1) = False Then
+        If CanJMeld(Ranks.Ace) = False Then
             SortP()
             Exit Sub
         End If
-        ActionLblClicked(1)
+        ActionLblClicked(Ranks.Ace)
     End Sub
 
     ''' <summary>
@@ -330,7 +330,7 @@ Partial Public Class Table
         Dim NCPure As Integer = 0 'No of cards pure in hand
         Dim NCWild As Integer = 0 'No of Wild in hand
         'Meld already made with pure? Or wilds?
-        If Melds(Rnk).MeldsMade(0) = True Then
+        If Melds(Rnk).MeldsMade(WH.Phand) = True Then
             Can = True
         Else
             'Check in hand for a 2/3 of cards/wilds
@@ -447,7 +447,7 @@ Partial Public Class Table
                 If Cds(TheCard).Rnk = Ranks.Two Or Cds(TheCard).Rnk = Ranks.Joker Then
                     ' A wild card that is the last card in hand cannot be placed without a
                     ' canasta, since that would empty the hand.
-                    If Not HasCanasta(0) And NCH(0) = 1 Then
+                    If Not HasCanasta(WH.Phand) And NCH(WH.Phand) = 1 Then
                         PrtIns(" you cannot add this Wild card - no Canasta.")
                         Exit Sub
                     End If
@@ -465,15 +465,15 @@ Partial Public Class Table
                 ' Black threes can only be melded as the player's entire remaining hand, with a
                 ' canasta. They all go into meld 3 together, and the loop stops once the count of
                 ' threes has been moved.
-                If CardCount(3) = 3 And Cds(TheCard).Rnk = Ranks.BlackThree Then
-                    If NCH(0) = 3 Then
-                        If HasCanasta(0) Then
+                If CardCount(Ranks.BlackThree) = 3 And Cds(TheCard).Rnk = Ranks.BlackThree Then
+                    If NCH(WH.Phand) = 3 Then
+                        If HasCanasta(WH.Phand) Then
                             'Meld remaining 3 Black threes creating a new 3 meld.
                             For LR3s = 1 To 108
                                 If Cds(LR3s).Pos = WH.Phand Then
                                     If Cds(LR3s).Rnk = Ranks.BlackThree Then
-                                        VariablesForMeld(LR3s, 3, WH.Phand)
-                                        SortaMeld(3, WH.Phand)
+                                        VariablesForMeld(LR3s, Ranks.BlackThree, WH.Phand)
+                                        SortaMeld(Ranks.BlackThree, WH.Phand)
                                         BlackThreesMelded += 1
                                         If BlackThreesMelded = 3 Then Exit Sub
                                     End If
@@ -481,7 +481,7 @@ Partial Public Class Table
                             Next LR3s
                         End If
                     Else
-                        If Not HasCanasta(0) Then
+                        If Not HasCanasta(WH.Phand) Then
                             LblInstructions.Text = My.Settings.Sname + " you must have Canasta to go out. Cannot meld Black Threes"
                         Else
                             LblInstructions.Text = My.Settings.Sname + " you must exactly 3/4 black 3s as last in hand. Cannot meld Black Threes"
@@ -491,14 +491,14 @@ Partial Public Class Table
                 End If
                 'As above but for 4 black Threes last in hand
                 BlackThreesMelded = 0
-                If CardCount(3) = 4 And Cds(TheCard).Rnk = Ranks.BlackThree Then
-                    If NCH(0) = 4 Then
-                        If HasCanasta(0) Then
+                If CardCount(Ranks.BlackThree) = 4 And Cds(TheCard).Rnk = Ranks.BlackThree Then
+                    If NCH(WH.Phand) = 4 Then
+                        If HasCanasta(WH.Phand) Then
                             For LR3s = 1 To 108
                                 If Cds(LR3s).Pos = WH.Phand Then
                                     If Cds(LR3s).Rnk = Ranks.BlackThree Then
-                                        VariablesForMeld(LR3s, 3, WH.Phand)
-                                        SortaMeld(3, WH.Phand)
+                                        VariablesForMeld(LR3s, Ranks.BlackThree, WH.Phand)
+                                        SortaMeld(Ranks.BlackThree, WH.Phand)
                                         BlackThreesMelded += 1
                                         If BlackThreesMelded = 4 Then Exit Sub
                                     End If
@@ -506,7 +506,7 @@ Partial Public Class Table
                             Next LR3s
                         End If
                     Else
-                        If Not HasCanasta(0) Then
+                        If Not HasCanasta(WH.Phand) Then
                             LblInstructions.Text = My.Settings.Sname + " you must have Canasta to go out. Cannot meld Black Threes"
                         Else
                             LblInstructions.Text = My.Settings.Sname + " you must exactly 3/4 black 3s as last in hand. Cannot meld Black Threes"
@@ -651,10 +651,10 @@ Partial Public Class Table
             '      are calculated in Scores
             GetMeldScores(WH.Phand)
             'Check Min Meld is met
-            If HandScore(0) > 0 Then
+            If HandScore(WH.Phand) > 0 Then
                 ' The minimum meld is only tested when something has been melded this hand, which
-                ' means HandScore(0) > 0. A plain discard with no melds skips it.
-                If MinMeldMet(0) = False And HandScore(0) < MinMeld(0) Then
+                ' means HandScore(WH.Phand) > 0. A plain discard with no melds skips it.
+                If MinMeldMet(WH.Phand) = False And HandScore(WH.Phand) < MinMeld(WH.Phand) Then
                     PrtIns(" you have not made min. meld - meld more or Take Back.")
                     PDiscard = False
                     PMeld = True
@@ -668,7 +668,7 @@ Partial Public Class Table
 
             ' With no canasta the last card cannot be discarded, so the turn passes to the
             ' computer without a discard.
-            If HasCanasta(0) = False And NCH(0) = 1 Then
+            If HasCanasta(WH.Phand) = False And NCH(WH.Phand) = 1 Then
                 PrtIns(" you cannot discard last card with no Canasta " + My.Settings.NName + " will now play.")
                 Pturn = False
                 PMeld = False
@@ -698,11 +698,11 @@ Partial Public Class Table
         Dim Com As Boolean = True
 
 
-        For J = 1 To 13
-            If J = 2 Or J = 3 Then
+        For J = Ranks.Ace To Ranks.King
+            If J = Ranks.Two Or J = Ranks.BlackThree Then
             Else
-                If Melds(J).MeldsMade(0) Then
-                    If Melds(J).TotMelded(0) < 3 Then
+                If Melds(J).MeldsMade(WH.Phand) Then
+                    If Melds(J).TotMelded(WH.Phand) < 3 Then
                         Com = False
                         Exit For
                     End If
@@ -768,50 +768,50 @@ Partial Public Class Table
     ''' </summary>
     Private Sub ChangeTxtLbl(Rnk As Ranks)
         Select Case Rnk
-            Case 4
+            Case Ranks.Four
                 LblFoursS.Text = "Fours"
                 LblFoursS.BackColor = Color.Aquamarine
 
 
-            Case 5
+            Case Ranks.Five
                 LblFivesS.Text = "Fives"
                 LblFivesS.BackColor = Color.Aquamarine
 
 
-            Case 6
+            Case Ranks.Six
                 LblSixesS.Text = "Sixes"
                 LblSixesS.BackColor = Color.Aquamarine
 
 
-            Case 7
+            Case Ranks.Seven
                 LblSevensS.Text = "Sevens"
                 LblSevensS.BackColor = Color.Aquamarine
 
-            Case 8
+            Case Ranks.Eight
                 LblEightsS.Text = "Eight"
                 LblEightsS.BackColor = Color.Aquamarine
 
-            Case 9
+            Case Ranks.Nine
                 LblNinesS.Text = "Nines"
                 LblNinesS.BackColor = Color.Aquamarine
 
-            Case 10
+            Case Ranks.Ten
                 LblTensS.Text = "Tens"
                 LblTensS.BackColor = Color.Aquamarine
 
-            Case 11
+            Case Ranks.Jack
                 LblJacksS.Text = "Jacks"
                 LblJacksS.BackColor = Color.Aquamarine
 
-            Case 12
+            Case Ranks.Queen
                 LblQueensS.Text = "Queens"
                 LblQueensS.BackColor = Color.Aquamarine
 
-            Case 13
+            Case Ranks.King
                 LblKingsS.Text = "Kings"
                 LblKingsS.BackColor = Color.Aquamarine
 
-            Case 1
+            Case Ranks.Ace
                 LblAcesS.Text = "Aces"
                 LblAcesS.BackColor = Color.Aquamarine
 

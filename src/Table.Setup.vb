@@ -145,7 +145,7 @@ Partial Public Class Table
         Next Ik1
         'Set up initially for North and South players no cards have been melded and no melds have enough cards to make sequence
         For L As Integer = 0 To 1
-            For M As Integer = 1 To 13
+            For M As Integer = SetItUp.Ranks.Ace To SetItUp.Ranks.King
                 ' Ranks 1 to 13 are reset for both players, so meld and canasta flags start empty
                 ' for each hand.
                 SetItUp.Melds(M).CanMixed(L) = False
@@ -158,7 +158,7 @@ Partial Public Class Table
             Next M
         Next L
         For IX As Integer = 0 To 1
-            For IK As Integer = 1 To 13
+            For IK As Integer = SetItUp.Ranks.Ace To SetItUp.Ranks.King
                 SetItUp.Melds(IK).WildMelded(IX) = 0
                 SetItUp.Melds(IK).PureMelded(IX) = 0
                 SetItUp.Melds(IK).MixedMeld(IX) = False
