@@ -9,7 +9,6 @@ Partial Public Class Table
         NumRed3(Who) = 0
         BnsCanMix(Who) = 0
         BnsCanPure(Who) = 0
-        NumRed3(Who) = 0
         Select Case Who
             Case WH.NHand
                 ' Red threes are scanned only at indices 105 to 108, so the deck setup must keep

@@ -540,7 +540,6 @@ Partial Public Class Table
         ' Otherwise they are left as they are.
         If NCH(WH.Phand) = 0 Then
             Pturn = False : PTakeCard = False
-            PTakeCard = False
             PMeld = False
         End If
         ' Every path that gets past the HandOver check leaves the method with DelayMS equal to

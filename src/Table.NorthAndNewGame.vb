@@ -1,10 +1,6 @@
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-#Region " Variables"
-
-#End Region
-
     ''' <summary>
     ''' Any side other than the player is sorted as the N hand.
     ''' </summary>
@@ -12,74 +8,71 @@ Partial Public Class Table
         If Who = WH.Phand Then SortP() Else SortN()
     End Sub
     Private Sub TakeDiscardPile(ByVal Who As WH)
-        Dim POutsidePile As Boolean = False
         Dim C As Integer
         Dim T As Integer
         Dim W As Integer
         Dim I As Integer
-        If Not POutsidePile Then
-            For I = 1 To 108
-                ' First, pile cards matching the up card's rank go straight to the meld.
-                If Cds(I).Pos = WH.Discard Then
-                    If Cds(I).Rnk = Cds(UpCard).Rnk Then
-                        MoveDiscardMiddle(I)
-                        VariablesForMeld(I, Cds(I).Rnk, Who)
-                        SortaMeld(Cds(I).Rnk, Who)
-                        If Who = WH.NHand Then SortN()
-                    End If
+        For I = 1 To 108
+            ' First, pile cards matching the up card's rank go straight to the meld.
+            If Cds(I).Pos = WH.Discard Then
+                If Cds(I).Rnk = Cds(UpCard).Rnk Then
+                    MoveDiscardMiddle(I)
+                    VariablesForMeld(I, Cds(I).Rnk, Who)
+                    SortaMeld(Cds(I).Rnk, Who)
+                    If Who = WH.NHand Then SortN()
                 End If
-            Next
-            ' The rest of the pile goes to the taker's hand. Red threes go instead to that side's
-            ' red-three area and bonus scores are recomputed.
-            For C = 1 To 108
-                If Cds(C).Pos = WH.Discard Then
-                    If Cds(C).Rnk = Ranks.RedThree Then
-                        If Who = WH.Phand Then Cds(C).Pos = WH.RedS Else Cds(C).Pos = WH.RedN
-                        SortRedThree(Who)
-                        GetBonusScores(Who)
-                    Else
-                        Cds(C).Pos = Who
-                        CardCount(Cds(C).Rnk) += 1
-                        MoveDiscardMiddle(C)
-                        SortAhand(Who)
-                    End If
-                End If
-            Next
-            ' Animation runs 100 ms slower while the pile is taken and is restored afterwards.
-            DelayMS = My.Settings.Speed + 100
-            For T = 1 To 108
-                If Cds(T).Pos = Who Then
-                    If Cds(T).Rnk = Cds(UpCard).Rnk Then
-                        'need to exclude whoever takes pile as part of existing meld
-                        If Who = WH.Phand Then
-                            ' For the player, the whole loop ends as soon as this rank's meld
-                            ' totals three cards, so any further matching cards stay in the hand.
-                            If Melds(Cds(T).Rnk).TotMelded(WH.Phand) = 3 Then Exit For
-                        End If
-                        ' The card leaves the hand for the meld, so its rank count drops before it
-                        ' is melded.
-                        CardCount(Cds(T).Rnk) -= 1
-                        PxCds(T).Image = Cds(T).Img    'Place up card on top of pile
-                        SortAhand(Who)
-                        PauseIt()
-                        VariablesForMeld(T, Cds(T).Rnk, Who)
-                        SortaMeld(Cds(T).Rnk, Who)
-                    End If
-                End If
-            Next
-            SortAhand(Who)
-            DelayMS = My.Settings.Speed
-            ' If the pile and hand give only two cards of the up card's rank, the first card
-            ' numbered 1 to 12 in the hand is added as a wild card to reach three.
-            If Melds(Cds(UpCard).Rnk).TotMelded(Who) = 2 Then
-                For W = 1 To 12
-                    If Cds(W).Pos = Who Then
-                        AddWildMeld(W, Cds(UpCard).Rnk, Who)
-                        CardCount(Cds(W).Rnk) -= 1
-                        Exit For
-                    End If
-                Next
             End If
+        Next
+        ' The rest of the pile goes to the taker's hand. Red threes go instead to that side's
+        ' red-three area and bonus scores are recomputed.
+        For C = 1 To 108
+            If Cds(C).Pos = WH.Discard Then
+                If Cds(C).Rnk = Ranks.RedThree Then
+                    If Who = WH.Phand Then Cds(C).Pos = WH.RedS Else Cds(C).Pos = WH.RedN
+                    SortRedThree(Who)
+                    GetBonusScores(Who)
+                Else
+                    Cds(C).Pos = Who
+                    CardCount(Cds(C).Rnk) += 1
+                    MoveDiscardMiddle(C)
+                    SortAhand(Who)
+                End If
+            End If
+        Next
+        ' Animation runs 100 ms slower while the pile is taken and is restored afterwards.
+        DelayMS = My.Settings.Speed + 100
+        For T = 1 To 108
+            If Cds(T).Pos = Who Then
+                If Cds(T).Rnk = Cds(UpCard).Rnk Then
+                    'need to exclude whoever takes pile as part of existing meld
+                    If Who = WH.Phand Then
+                        ' For the player, the whole loop ends as soon as this rank's meld
+                        ' totals three cards, so any further matching cards stay in the hand.
+                        If Melds(Cds(T).Rnk).TotMelded(WH.Phand) = 3 Then Exit For
+                    End If
+                    ' The card leaves the hand for the meld, so its rank count drops before it
+                    ' is melded.
+                    CardCount(Cds(T).Rnk) -= 1
+                    PxCds(T).Image = Cds(T).Img    'Place up card on top of pile
+                    SortAhand(Who)
+                    PauseIt()
+                    VariablesForMeld(T, Cds(T).Rnk, Who)
+                    SortaMeld(Cds(T).Rnk, Who)
+                End If
+            End If
+        Next
+        SortAhand(Who)
+        DelayMS = My.Settings.Speed
+        ' If the pile and hand give only two cards of the up card's rank, the first card
+        ' numbered 1 to 12 in the hand is added as a wild card to reach three.
+        If Melds(Cds(UpCard).Rnk).TotMelded(Who) = 2 Then
+            For W = 1 To 12
+                If Cds(W).Pos = Who Then
+                    AddWildMeld(W, Cds(UpCard).Rnk, Who)
+                    CardCount(Cds(W).Rnk) -= 1
+                    Exit For
+                End If
+            Next
         End If
         SortAhand(Who)
         ShuffleDiscard()

@@ -51,24 +51,24 @@ Partial Public Class Table
         GetBonusScores(WH.NHand)
         ' The labels show counts times value. For example, 2 pure canastas show 1000 and 1 mixed
         ' canasta shows 300.
-        LblCanPureP.Text = CStr(BnsCanPure(WH.Phand) * 500)
-        LblCanPureN.Text = CStr(BnsCanPure(WH.NHand) * 500)
-        LblCanMixedP.Text = CStr(BnsCanMix(WH.Phand) * 300)
-        LblCanMixedN.Text = CStr(BnsCanMix(WH.NHand) * 300)
-        LblPointsHandP.Text = CStr(PtsHand(WH.Phand))
-        LblPointsHandN.Text = CStr(PtsHand(WH.NHand))
-        LblRedThreesP.Text = CStr(BnsRed3(WH.Phand))
-        LblRedThreesN.Text = CStr(BnsRed3(WH.NHand))
+        LblCanPureP.Text = BnsCanPure(WH.Phand) * 500
+        LblCanPureN.Text = BnsCanPure(WH.NHand) * 500
+        LblCanMixedP.Text = BnsCanMix(WH.Phand) * 300
+        LblCanMixedN.Text = BnsCanMix(WH.NHand) * 300
+        LblPointsHandP.Text = PtsHand(WH.Phand)
+        LblPointsHandN.Text = PtsHand(WH.NHand)
+        LblRedThreesP.Text = BnsRed3(WH.Phand)
+        LblRedThreesN.Text = BnsRed3(WH.NHand)
 
         ' A side with no cards left gets 100. If both hands are empty, both get it.
         If NCH(WH.Phand) = 0 Then
             OutFirstBns(WH.Phand) = 100
-            LblOutFirstP.Text = CStr(OutFirstBns(WH.Phand))
+            LblOutFirstP.Text = OutFirstBns(WH.Phand)
         End If
 
         If NCH(WH.NHand) = 0 Then
             OutFirstBns(WH.NHand) = 100
-            LblOutFirstN.Text = CStr(OutFirstBns(WH.NHand))
+            LblOutFirstN.Text = OutFirstBns(WH.NHand)
         End If
 
         'Individual scores into totals.
@@ -78,14 +78,14 @@ Partial Public Class Table
         '  Points of this hand
         PtsG(WH.Phand) = BnsScore(WH.Phand) + OutFirstBns(WH.Phand) + HandScore(WH.Phand) - PtsHand(WH.Phand)
         PtsG(WH.NHand) = BnsScore(WH.NHand) + OutFirstBns(WH.NHand) + HandScore(WH.NHand) - PtsHand(WH.NHand)
-        LBlHandTotalP.Text = CStr(PtsG(WH.Phand))
-        LblHandTotalN.Text = CStr(PtsG(WH.NHand))
+        LBlHandTotalP.Text = PtsG(WH.Phand)
+        LblHandTotalN.Text = PtsG(WH.NHand)
 
-        LblGamePointsP.Text = CStr(My.Settings.TotalScoreS)
-        LblGamePointsN.Text = CStr(My.Settings.TotalScoreN)
+        LblGamePointsP.Text = My.Settings.TotalScoreS
+        LblGamePointsN.Text = My.Settings.TotalScoreN
 
-        LblCardPointsP.Text = CStr(HandScore(WH.Phand))
-        LblCardPointsN.Text = CStr(HandScore(WH.NHand))
+        LblCardPointsP.Text = HandScore(WH.Phand)
+        LblCardPointsN.Text = HandScore(WH.NHand)
 
         LblNameP.Text = My.Settings.Sname
         LblNameR.Text = My.Settings.NName
@@ -186,9 +186,9 @@ Partial Public Class Table
         SortaMeld(MN, WH.Phand)
         SortAhand(WH.Phand)
         'Get player meld scores
-        GetBonusScores(Classic_CanastaII.WH.Phand)
+        GetBonusScores(WH.Phand)
         'Print player scores
-        PrintScores(Classic_CanastaII.WH.Phand)
+        PrintScores(WH.Phand)
         ' Clears the raised wild selection (0 for an Integer), so a later label click does not add
         ' the same card again.
         WildToMeld = Nothing

@@ -4,11 +4,6 @@ Imports System.Drawing.Text
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-#Region "Old Buttons but still in use"
-
-#End Region
-
-    'This procedure is not used any longer
     Private Sub ClearIt()
         SetItUp.DelayMS = My.Settings.Speed
 

@@ -6,8 +6,6 @@ Partial Public Class Table
     ''' player's side. Each returned card sets PTakeCard and clears PMeldDiscard.
     ''' </summary>
     Private Sub GoBack()
-        Dim SW As Boolean = False
-
         ' Before the minimum meld is met, every melded card goes back, whatever the size of its
         ' meld.
         For n As Integer = 1 To 108
@@ -32,7 +30,7 @@ Partial Public Class Table
                             SetItUp.Melds(SetItUp.Cds(n).WhichMeld(WH.Phand)).MixedMeld(WH.Phand) = False
                         End If
                     End If
-                    TSNMinMeld.Text = "Min Meld P " & CStr(MinMeld(WH.Phand))
+                    TSNMinMeld.Text = "Min Meld P " & MinMeld(WH.Phand)
                     SortP()
                     PrintScores(SetItUp.WH.Phand)
                     SetItUp.PauseIt()

@@ -2,7 +2,7 @@
 Partial Public Class Table
     Inherits System.Windows.Forms.Form
 
-#Region "I -Declaration of variables, constant and object."
+#Region "Declaration of variables, constant and object."
 
 	''' <summary>
 	''' Each array declared with upper bound 1 holds two slots, index 0 and 1, one per side. Every
